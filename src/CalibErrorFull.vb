@@ -1,0 +1,12 @@
+''' <summary>
+''' Notice that full-scale calibration is missing; OK closes it with DialogResult.OK.
+''' </summary>
+Public Class CalibErrorFull
+
+    Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.Close()
+    End Sub
+
+
+End Class

@@ -1,0 +1,11 @@
+''' <summary>
+''' Notice that no calibration data exists yet; its control box is hidden.
+''' </summary>
+Public Class CalibErrorNomeas
+
+    Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.Close()
+    End Sub
+
+End Class

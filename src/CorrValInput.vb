@@ -1,0 +1,32 @@
+Public Class CorrValInput
+
+    Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
+        Dim var As Double
+        var = CDbl(MeasValTxtBox.Text)
+        ' A zero measured value stores nothing, yet OK is still returned.
+        If var <> 0 Then
+            ' Both arrays keep old entries and grow together; with 3 list items the new pair goes
+            ' at index 3.
+            ReDim Preserve HrRealVal(HrCorrVal.HrValLstBox.Items.Count)
+            ReDim Preserve HrMeasVal(HrCorrVal.HrValLstBox.Items.Count)
+            HrRealVal(HrCorrVal.HrValLstBox.Items.Count) = CDbl(TrueValTxtBox.Text)
+            HrMeasVal(HrCorrVal.HrValLstBox.Items.Count) = CDbl(MeasValTxtBox.Text)
+        End If
+
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.Close()
+    End Sub
+
+    Private Sub Cancel_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel_Button.Click
+        Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Each load starts both boxes empty.
+    ''' </summary>
+    Private Sub CorrValInput_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Me.TrueValTxtBox.Text = ""
+        Me.MeasValTxtBox.Text = ""
+    End Sub
+End Class

@@ -1,0 +1,229 @@
+Module PublicModule
+
+    Public Y_AdZero As Integer 'ゼロ点調整(AD)
+    Public Y_AdFull As Integer
+    ''' <summary>
+    ''' Every array here declared with bound 4 holds five entries, indices 0 to 4, one per stored
+    ''' result.
+    ''' </summary>
+    Public Y_CalibParam(4) As Integer
+    ''' <summary>
+    ''' Each slot starts as Nothing, so a curve's Short array must be assigned before it is indexed.
+    ''' </summary>
+    Public y(4)() As Short
+    Public Y_Factor As Integer
+
+    Public Z_AdZero As Integer
+    Public Z_AdFull As Integer
+    Public Z_CalibParam(4) As Integer
+    Public z(4)() As Short
+    Public Z_Factor As Integer
+
+    ''' <summary>
+    ''' Same shape as y and z; each slot is Nothing until assigned.
+    ''' </summary>
+    Public ae(4)() As Short
+
+    Public ZFullScale(4) As Integer
+    Public ZStartLoad(4) As Double
+    Public ZEndLoad(4) As Double
+    Public ZSpeed(4) As Double
+    Public ZFullCnt(4) As Short
+
+    Public YFullScale(4) As Short
+
+    Public YFullCnt(4) As Short
+
+    Public MeasTimes(4) As Short
+
+    Public NumPoints(4) As Integer
+
+    ''' <summary>
+    ''' These byte arrays are also Nothing per slot until filled.
+    ''' </summary>
+    Public DateStr(4)() As Byte
+    Public TimeStr(4)() As Byte
+    Public Samples(4)() As Byte
+    Public Operators(4)() As Byte
+    Public Distance(4) As Integer
+
+    Public CursorPoint(4) As Integer
+    Public StaDp(4) As Integer
+    Public EndDp(4) As Integer
+
+    Public YSpeed(4) As Double
+
+    Public YDataMax(4) As Short
+    Public YDataMin(4) As Short
+    Public ZDataMax(4) As Short
+    Public ZDataMin(4) As Short
+    Public AEDataMax(4) As Short
+    Public AEDataMin(4) As Short
+
+    Public SampleSpeed(4) As Short
+
+    ''' <summary>
+    ''' Six speeds, each twice the one before, at indices 0 to 5; an index of 6 or more is out of
+    ''' range.
+    ''' </summary>
+    Public SampSpeed() As Short = {15, 30, 60, 120, 240, 480}
+    Public MeasMode As Integer
+
+    Public DatMaxX(4) As Double
+
+    ''' <summary>
+    ''' Bound 16 gives 17 characters, indices 0 to 16.
+    ''' </summary>
+    Public tDate(16) As Char
+    Public tTime(16) As Char
+    Public FileName(4) As String
+
+    ''' <summary>
+    ''' Bound 1 gives two entries, indices 0 and 1.
+    ''' </summary>
+    Public HrRealVal(1) As Double
+    Public HrMeasVal(1) As Double
+    Public HrTmpVal(1) As Double
+
+    ''' <summary>
+    ''' Members start at 1, so the default value 0 matches no member.
+    ''' </summary>
+    Enum DataMode
+        DataZ = 1
+        DataY = 2
+        DataAe = 3
+        DataAcc = 4
+    End Enum
+
+    ''' <summary>
+    ''' Bound 31 gives 32 characters, indices 0 to 31.
+    ''' </summary>
+    Public Sample(31) As Char
+    Public MOperator(31) As Char
+
+    Public X_ManSpd As Integer
+    Public Y_ManSpd As Integer
+    Public Z_ManSpd As Integer
+
+    Public XGridDisp As Boolean
+    Public YGridDisp As Boolean
+
+    Public HrCorr1 As Integer
+    Public HrCorr2 As Integer
+    Public HrVal As Double
+
+    Public DrawWidth As Integer
+    Public DrawHeight As Integer
+
+    Public DrawStatus As Short
+    Public dnum As Integer
+    Public drawed As Boolean
+    Public DataPoint As Integer
+
+    Public MaxX As Double
+    Public MaxData As Double
+    Public ElDialogVal As Integer
+    Public AdDialogVal As Integer
+
+    ''' <summary>
+    ''' These stay Nothing until sized with ReDim.
+    ''' </summary>
+    Public dx1() As Double
+    Public dy1() As Double
+    Public dz1() As Double
+    Public dae1() As Double
+
+    Public DataError As Boolean = False
+
+    Public theWaveDataMax As Double
+    Public dataBufCountNew As Integer
+    Public dataBufCount As Integer
+
+    Public gArea As Graphics
+    Public Peak As Single
+
+    Public psetdlg_res As Boolean
+
+    Public MinX As Double
+    Public MinData As Double
+    Public AeMax As Double
+    Public AeMin As Double
+
+    Public YDispFlag As Boolean
+    Public ZDispFlag As Boolean
+    Public AEDispFlag As Boolean
+
+    Public X_Max_val As Double
+    Public X_Min_val As Double
+    Public Y_Max_val As Double
+    Public Y_Min_val As Double
+
+    Public mouse_flag As Boolean
+    Public mouse_drawed As Boolean
+    Public CursorNo As Short
+    Public CursorPosX(4) As Integer
+    Public csvFullSave As Boolean
+    Public MouseZoom As Boolean
+    Public Z_Expand As Double
+    Public dnOld As Integer
+    Public SensorSerial As UInt16
+
+    ''' <summary>
+    ''' Elements default to False until set.
+    ''' </summary>
+    Public FileReadFlag(4) As Boolean
+    'USB Command structure
+    Public commandInfo As New UsbCommandInfo
+
+    Public IsVALRINIX(4) As Boolean
+
+    Public AMeasMode(4) As Short
+
+    Public bootTimeout As Boolean
+
+    Public XAutoGrid As Boolean
+    Public YAutoGrid As Boolean
+
+    '共通データ
+    Public CmdMap As Integer    '送信用コマンドテーブル  通常はゼロ
+    Public SenNum As Integer    '1->短針計用 2->スベリ片側
+
+    Public YFullSc As Integer   '厚み計フルスケール
+    Public YSpd As Integer      '厚み計ストローク
+    Public YDist As Integer     '厚み計スリップ長
+
+    Public Y_MaxDsp As Integer
+    Public MaxLod As Integer
+    Public StaLod As Integer
+    Public EndLod As Integer
+    Public SmpSpd As Integer
+
+    Public Const MOT_START As Integer = &H1
+    Public Const MOT_STOP As Integer = &H0
+
+    Public Const MEAS_START As Integer = &H1
+    Public Const MEAS_STOP As Integer = &H0
+
+    Public Const X_STA_OFFS As Integer = 40
+    Public Const X_END_OFFS As Integer = 10
+
+    Public Const Y_STA_OFFS As Integer = 20
+    Public Const Y_END_OFFS As Integer = 30
+
+    Public Const MOT_DIRECT_CCW As Integer = &H0
+    Public Const MOT_DIRECT_CW As Integer = &H1
+
+    Public ZSpd As Integer      '変位計ストローク
+
+    Public X_ManDirect As Integer
+    Public Y_ManDirect As Integer
+    Public Z_ManDirect As Integer
+
+    Public Const SetFactor As Integer = 1
+    Public Const SetScale As Integer = 2
+
+    Public Const NORMAL As Integer = 0
+    Public Const HR As Integer = 1
+    Public Const CONST_MODE As Integer = &H2
+
+End Module
