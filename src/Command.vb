@@ -353,5 +353,25 @@ Module Command
         PV_LOWER = 3407
         PV_UPPER = 3408
     End Enum
+    ''' <summary>
+    ''' Inf and Clb are the command maps (CmdMap 1 uses CMD_ID_V1, Clb is map 2 with the sensor
+    ''' serial). The names with an underscore are the V1 IDs used under Inf; the others are V2 IDs.
+    ''' </summary>
+    Public Enum Cmd As Integer
+        Inf = 1
+        Clb = 2
+        Y_Fact = CMD_ID_V1.Y_FACTOR
+        YFact = CMD_ID_V2.Y_FACTOR
+        Z_Fact = CMD_ID_V1.Z_FACTOR
+        ZFact = CMD_ID_V2.Z_FACTOR
+        Y_Zero = CMD_ID_V1.Y_CALIB_ZERO
+        YzeroAD = CMD_ID_V2.Y_CALIB_ZERO
+        Z_Zero = CMD_ID_V1.Z_CALIB_ZERO
+        ZzeroAD = CMD_ID_V2.Z_CALIB_ZERO
+        Y_Full = CMD_ID_V1.Y_CALIB_FULL
+        YFullAD = CMD_ID_V2.Y_CALIB_FULL
+        Z_Full = CMD_ID_V1.Z_CALIB_FULL
+        ZFullAD = CMD_ID_V2.Z_CALIB_FULL
+    End Enum
 
 End Module

@@ -26,19 +26,19 @@ Module DrawnigModule
         MainForm.ScatterGraph1.Plots(5).Visible = True
     End Sub
     Public Sub drawData()
-        Dim my As Integer
+        Dim mi As Integer
         ' Only points added since the last call are converted; earlier entries stay in dx1, dy1
         ' and dz1, so plotting from 0 is complete.
-        For my = dnOld To DataPoint - 1
-            dx1(my) = YDist * my / dnum
+        For mi = dnOld To DataPoint - 1
+            dx1(mi) = YDist * mi / dnum
             ' Scales y(0) by MaxLod over the zero-to-full span; 500 with span 1000 and MaxLod 200
             ' gives 100.
-            dy1(my) = y(0)(my) * MaxLod / (Y_AdFull - Y_AdZero)
+            dy1(mi) = y(0)(mi) * MaxLod / (Y_AdFull - Y_AdZero)
         Next
         MainForm.ScatterGraph1.Plots(0).PlotXY(dx1, dy1, 0, DataPoint - 1)
 
-        For my = dnOld To DataPoint - 1
-            dz1(my) = z(0)(my) * MaxLod / (Z_AdFull - Z_AdZero)
+        For mi = dnOld To DataPoint - 1
+            dz1(mi) = z(0)(mi) * MaxLod / (Z_AdFull - Z_AdZero)
         Next
         MainForm.ScatterGraph1.Plots(5).PlotXY(dx1, dz1, 0, DataPoint - 1)
 

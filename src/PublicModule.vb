@@ -226,4 +226,21 @@ Module PublicModule
     Public Const HR As Integer = 1
     Public Const CONST_MODE As Integer = &H2
 
+    'センサ校正のコマンドID (CmdMap = 1 は V1、それ以外は V2)
+    Public Const CalibModeSet As Integer = CMD_ID_V2.IN_SEN_CALIB
+    Public Const Y_FactorSet As Integer = CMD_ID_V1.Y_FACTOR
+    Public Const YFactSet As Integer = CMD_ID_V2.Y_FACTOR
+    Public Const YMaxLodSet As Integer = CMD_ID_V1.Y_FULL_SCALE
+    Public Const YFullsSet As Integer = CMD_ID_V2.Y_FULL_SCALE
+    Public Const Y_ZeroCalib As Integer = CMD_ID_V1.Y_CALIB
+    Public Const YCalibValue As Integer = CMD_ID_V2.Y_CALIB
+    Public Const Z_FactorSet As Integer = CMD_ID_V1.Z_FACTOR
+    Public Const ZFactSet As Integer = CMD_ID_V2.Z_FACTOR
+    Public Const Z_MaxLodSet As Integer = CMD_ID_V1.Z_FULL_SCALE
+    Public Const ZFullsSet As Integer = CMD_ID_V2.Z_FULL_SCALE
+    Public Const Z_ZeroCalib As Integer = CMD_ID_V1.Z_CALIB
+    Public Const ZCalibValue As Integer = CMD_ID_V2.Z_CALIB
+    Public Const Sen_NumberSet As Integer = CMD_ID_V1.CUR_SENSOR
+    Public Const SenNumSet As Integer = CMD_ID_V2.CUR_SENSOR
+
 End Module

@@ -1,0 +1,17 @@
+''' <summary>
+''' Start confirmation for ExecMeas: OK or Enter starts the run; Cancel, Esc or closing the window
+''' gives Cancel, which ends it.
+''' </summary>
+Public Class MeasStartDlg
+
+    Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.Close()
+    End Sub
+
+    Private Sub Cancel_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel_Button.Click
+        Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.Close()
+    End Sub
+
+End Class
