@@ -245,6 +245,8 @@ Partial Public Class MainForm
                 dp = dp + 1
             End If
             dn = dp * 64
+            ' The padding to whole blocks of 64 can run past the end of a short run's buffers.
+            ReDim Preserve y(0)(dn - 1), z(0)(dn - 1), ae(0)(dn - 1)
 
             For ii = DataPoint To (dn - 1)
                 y(0)(ii) = 0
@@ -617,14 +619,7 @@ Partial Public Class MainForm
 
         ' DRANEBEX-101/DRANEBEX-1000 binary check
         val2 = reader.ReadBytes(16)
-        If val2(0) = Asc("C") And
-            val2(1) = Asc("S") And
-            val2(2) = Asc("R") And
-            val2(3) = Asc("-") And
-            val2(4) = Asc("1") And
-            val2(5) = Asc("0") And
-            val2(6) = Asc("1") And
-            val2(7) = Asc(" ") Then
+        If System.Text.Encoding.ASCII.GetString(val2, 0, 13) = "DRANEBEX-101 " Then
 
 
             IsVALRINIX(no) = False
@@ -647,14 +642,7 @@ Partial Public Class MainForm
             flag = ReadData101(fs, reader, no, measNo, finfo.Length)
 
 
-        ElseIf val2(0) = Asc("C") And
-            val2(1) = Asc("S") And
-            val2(2) = Asc("R") And
-            val2(3) = Asc("-") And
-            val2(4) = Asc("1") And
-            val2(5) = Asc("0") And
-            val2(6) = Asc("0") And
-            val2(7) = Asc("0") Then
+        ElseIf System.Text.Encoding.ASCII.GetString(val2, 0, 13) = "DRANEBEX-1000" Then
 
             IsVALRINIX(no) = True
             ' Only version "1.01" DRANEBEX-1000 files are read. Any other version returns without a

@@ -67,20 +67,32 @@ Public NotInheritable Class Ui
     End Sub
 
     ''' <summary>
-    ''' Answers the program's next file dialog with path, as a user types the name and presses the
-    ''' open or save button (Mono's own file dialog).
+    ''' Answers the program's next file dialog with path (Nothing: cancels it), as a user types the
+    ''' name and presses the open or save button of Mono's own file dialog. The timer returned
+    ''' stays enabled until the dialog has opened.
     ''' </summary>
-    Public Shared Sub OnFile(ByVal dialog As FileDialog, ByVal path As String)
+    Public Shared Function OnFile(ByVal dialog As FileDialog, ByVal path As String) As System.Windows.Forms.Timer
         Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
         Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
         AddHandler timer.Tick, Sub()
                                    Dim form As Form = DirectCast(GetType(FileDialog).GetField("form", flags).GetValue(dialog), Form)
                                    If form IsNot Nothing AndAlso form.Visible Then
                                        timer.Stop()
-                                       timer.Dispose()
-                                       DirectCast(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(dialog), ComboBox).Text = path
-                                       DirectCast(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(dialog), Button).PerformClick()
+                                       Dim button As String = If(path Is Nothing, "cancelButton", "openSaveButton")
+                                       If path IsNot Nothing Then DirectCast(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(dialog), ComboBox).Text = path
+                                       DirectCast(GetType(FileDialog).GetField(button, flags).GetValue(dialog), Button).PerformClick()
                                    End If
+                               End Sub
+        timer.Start()
+        Return timer
+    End Function
+
+    ''' <summary>Runs action on the program's thread once, after ms milliseconds.</summary>
+    Public Shared Sub After(ByVal ms As Integer, ByVal action As Action)
+        Dim timer As New System.Windows.Forms.Timer With {.Interval = ms}
+        AddHandler timer.Tick, Sub()
+                                   timer.Stop()
+                                   action()
                                End Sub
         timer.Start()
     End Sub
