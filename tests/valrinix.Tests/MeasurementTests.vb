@@ -5,9 +5,6 @@ Imports valrinix
 Public Class MeasurementTests
     Private ReadOnly program As ProgramFixture
 
-    ''' <summary>The device's own USB init: it reads back what its EEPROM holds, as after a restart.</summary>
-    Private Declare Function USBDrv_Init Lib "csrusb.dll" () As Boolean
-
     Public Sub New(ByVal fixture As ProgramFixture)
         program = fixture
     End Sub
@@ -49,7 +46,7 @@ Public Class MeasurementTests
                    Assert.True(PublicModule.psetdlg_res)
                    Assert.Equal("sample A", New String(PublicModule.Sample).TrimEnd())
                    Assert.Equal("operator B", New String(PublicModule.MOperator).TrimEnd())
-                   Assert.True(USBDrv_Init())
+                   program.RestartDevice()
                    Dim dist, rate As Integer
                    program.Form.ReadParam(CMD_ID_V2.TEST_DIST, 0, dist)
                    program.Form.ReadParam(CMD_ID_V2.SAMP_SPEED, 0, rate)

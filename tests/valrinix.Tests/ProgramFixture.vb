@@ -14,6 +14,19 @@ Public Class ProgramFixture
     Public ConnectText As String
     Public ConnectMenus As Boolean
 
+    Private Declare Function USBDrv_Init Lib "csrusb.dll" () As Boolean
+
+    ''' <summary>
+    ''' Restarts the instrument with command map map: it reads back what its EEPROM holds. Then
+    ''' the program reads the parameters again as its start does.
+    ''' </summary>
+    Public Sub RestartDevice(Optional ByVal map As Integer = 2)
+        Environment.SetEnvironmentVariable("CSRUSB_CMDMAP", map.ToString())
+        Assert.True(USBDrv_Init())
+        Assert.True(CBool(Ui.Invoke(Form, "ReadMeasParam")))
+        Assert.Equal(map, PublicModule.CmdMap)
+    End Sub
+
     Public Sub New()
         Directory.CreateDirectory(Folder)
         Environment.CurrentDirectory = Folder
