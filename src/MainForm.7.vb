@@ -111,8 +111,9 @@ Partial Public Class MainForm
 
     Private Sub MovRdoBtn1_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles MovRdoBtn1.CheckedChanged
-        ' This runs on both checking and unchecking. The other button's handler then disables this
-        ' spinner, so which spinner ends up enabled depends on both handlers.
+        ' This runs on both checking and unchecking; only the button that becomes checked picks its
+        ' spinner, or the other button's handler would undo the choice.
+        If Not MovRdoBtn1.Checked Then Exit Sub
         If MovRdoBtn1.Enabled = True Then
             MovUpDn1.Enabled = True
         End If
@@ -121,6 +122,7 @@ Partial Public Class MainForm
 
     Private Sub MovRdoBtn2_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles MovRdoBtn2.CheckedChanged
+        If Not MovRdoBtn2.Checked Then Exit Sub
         If MovRdoBtn2.Enabled = True Then
             MovUpDn2.Enabled = True
         End If

@@ -25,17 +25,37 @@ Public NotInheritable Class Ui
         Return made
     End Function
 
-    ''' <summary>Runs a step on the program's thread and returns what it returns.</summary>
+    ''' <summary>The dialog answers still waiting; a step's end drops them.</summary>
+    Private Shared ReadOnly waiting As New List(Of System.Windows.Forms.Timer)
+
+    ''' <summary>
+    ''' Runs a step on the program's thread and returns what it returns. A step still running after
+    ''' a minute has its dialogs closed and fails.
+    ''' </summary>
     Public Shared Function Run(Of T)(ByVal action As Func(Of T)) As T
         Dim result As T
         Dim err As Exception = Nothing
-        host.Invoke(New MethodInvoker(Sub()
-                                          Try
-                                              result = action()
-                                          Catch ex As Exception
-                                              err = ex
-                                          End Try
-                                      End Sub))
+        Dim running As IAsyncResult = host.BeginInvoke(New MethodInvoker(Sub()
+                                                                          Try
+                                                                              result = action()
+                                                                          Catch ex As Exception
+                                                                              err = ex
+                                                                          Finally
+                                                                              For Each timer As System.Windows.Forms.Timer In waiting
+                                                                                  timer.Stop()
+                                                                              Next
+                                                                              waiting.Clear()
+                                                                          End Try
+                                                                      End Sub))
+        If Not running.AsyncWaitHandle.WaitOne(TimeSpan.FromSeconds(60)) Then
+            host.BeginInvoke(New MethodInvoker(Sub()
+                                                   For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
+                                                       f.Close()
+                                                   Next
+                                               End Sub))
+            running.AsyncWaitHandle.WaitOne(TimeSpan.FromSeconds(10))
+            Throw New TimeoutException("the step did not end; its open dialogs were closed")
+        End If
         If err IsNot Nothing Then System.Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(err).Throw()
         Return result
     End Function
@@ -48,14 +68,16 @@ Public NotInheritable Class Ui
     End Sub
 
     ''' <summary>
-    ''' Answers the next form of type T that opens, on the program's thread, with answer. Call
+    ''' Answers the next form of type T (and title, where given) that opens (not one already shown), on the program's thread, with answer. Call
     ''' from inside a step, before the step opens the form.
     ''' </summary>
-    Public Shared Sub OnOpen(Of T As Form)(ByVal answer As Action(Of T))
+    Public Shared Sub OnOpen(Of T As Form)(ByVal answer As Action(Of T), Optional ByVal title As String = Nothing)
+        Dim shown As List(Of Form) = Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible).ToList()
         Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
+        waiting.Add(timer)
         AddHandler timer.Tick, Sub()
                                    For Each f As Form In Application.OpenForms
-                                       If TypeOf f Is T AndAlso f.Visible Then
+                                       If TypeOf f Is T AndAlso f.Visible AndAlso Not shown.Contains(f) AndAlso (title Is Nothing OrElse f.Text = title) Then
                                            timer.Stop()
                                            timer.Dispose()
                                            answer(DirectCast(f, T))
@@ -74,6 +96,7 @@ Public NotInheritable Class Ui
     Public Shared Function OnFile(ByVal dialog As FileDialog, ByVal path As String) As System.Windows.Forms.Timer
         Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
         Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
+        waiting.Add(timer)
         AddHandler timer.Tick, Sub()
                                    Dim form As Form = DirectCast(GetType(FileDialog).GetField("form", flags).GetValue(dialog), Form)
                                    If form IsNot Nothing AndAlso form.Visible Then
@@ -90,6 +113,7 @@ Public NotInheritable Class Ui
     ''' <summary>Runs action on the program's thread once, after ms milliseconds.</summary>
     Public Shared Sub After(ByVal ms As Integer, ByVal action As Action)
         Dim timer As New System.Windows.Forms.Timer With {.Interval = ms}
+        waiting.Add(timer)
         AddHandler timer.Tick, Sub()
                                    timer.Stop()
                                    action()
