@@ -204,6 +204,7 @@ Public Class AnalysisTests
                    Dim steps As Double = (cursorAt() - 1.0) / 0.1
                    Assert.True(steps >= 1 AndAlso Math.Abs(steps - Math.Round(steps)) < 0.001, F.XValTxtBox.Text)
                    F.MovRdoBtn2.Checked = True
+                   Assert.True(F.MovUpDn2.Enabled And Not F.MovUpDn1.Enabled)
                    Dim before As Double = cursorAt()
                    Ui.After(50, Sub() Ui.Invoke(F.MovLeftBtn, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
                    Ui.Invoke(F.MovLeftBtn, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))

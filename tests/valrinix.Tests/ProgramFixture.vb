@@ -6,6 +6,8 @@ Imports valrinix
 ''' and uses File > 装置接続. Every test then works on that main form.
 ''' </summary>
 Public Class ProgramFixture
+    Implements IDisposable
+
     Public ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "valrinix-tests-" & Guid.NewGuid().ToString("N"))
     Public ReadOnly Unplugged As String
     Public Form As MainForm
@@ -44,6 +46,10 @@ Public Class ProgramFixture
                    ConnectText = Form.ResultBox.Text
                    ConnectMenus = Form.MeasToolStripMenuItem.Available And Form.DevConToolStripMenuItem.Available
                End Sub)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Directory.Delete(Folder, True)
     End Sub
 End Class
 
