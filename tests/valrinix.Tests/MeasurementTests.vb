@@ -35,7 +35,9 @@ Public Class MeasurementTests
     Public Sub ParameterDialogWritesChangesAndSavesThemOnTheDevice()
         Ui.Run(Sub()
                    Configure(0, 2, 100, 3, 0, 1000)
+                   Dim opened As Decimal
                    Ui.OnOpen(Of ParaSetDialog)(Sub(d)
+                                                   opened = d.YDistUpDn.Value
                                                    d.YDistUpDn.Value = 3
                                                    d.SmpSpd5RdoBtn.Checked = True
                                                    d.SampleTxtBox.Text = "sample A"
@@ -43,6 +45,7 @@ Public Class MeasurementTests
                                                    d.OK_Button.PerformClick()
                                                End Sub)
                    program.Form.ParaSetToolStripMenuItem.PerformClick()
+                   Assert.Equal(2D, opened)
                    Assert.True(PublicModule.psetdlg_res)
                    Assert.Equal("sample A", New String(PublicModule.Sample).TrimEnd())
                    Assert.Equal("operator B", New String(PublicModule.MOperator).TrimEnd())
@@ -90,8 +93,8 @@ Public Class MeasurementTests
     Public Sub StopEndsTheRunWithTheUserStopCauseAndKeepsItsPoints()
         Dim file As String = Path.Combine(program.Folder, "stopped.dranebex")
         Ui.Run(Sub()
-                   ' 10 mm at 1 mm/s: 600 points in 10 s, stopped after about 1.5 s
-                   Configure(0, 10, 100, 3, 0, 1000)
+                   ' constant load 3 kgf, 10 mm at 1 mm/s: 600 points in 10 s, stopped after about 1.5 s
+                   Configure(2, 10, 100, 3, 300, 1000)
                    Ui.After(1500, Sub() program.Form.StopBtn.PerformClick())
                    Measure(file)
                    ' Packets the device sent before it took the stop stay queued in the program and
@@ -101,6 +104,9 @@ Public Class MeasurementTests
                    Assert.Equal("ユーザーによる停止", program.Form.ResultBox.Text)
                    Dim points As Integer = PublicModule.NumPoints(0)
                    Assert.InRange(points, 1, 599)
+                   Assert.Equal({"3", "3"}, {program.Form.StaLodTxtBox1.Text, program.Form.EndLodTxtBox1.Text})
+                   Dim loads As Short() = PublicModule.z(0).Take(points).ToArray()
+                   Assert.InRange(loads.Max() - loads.Min(), 0, 10)
                    Dim blocks As Integer = (points + 63) \ 64
                    Assert.Equal(256 + 3 * blocks * 128, New FileInfo(file).Length)
                End Sub)
