@@ -101,7 +101,6 @@ static void defaults(void)
     st.val[Y_AXIS_SPD] = 100;  st.val[Z_AXIS_SPD] = 50;   st.val[Y_FULL_SCALE] = 10;
     st.val[Z_FULL_SCALE] = 20; st.val[Z_STA_LOD] = 0;     st.val[Z_END_LOD] = 1000;
     st.val[HR_CORR1] = 65536;  st.val[HR_CORR2] = 0;      st.val[SEN_CHECK] = 1;
-    st.val[TOUCH_LEVEL] = 10;  st.val[SMPL_FREQ] = 1000;  st.val[CALIB_DATE] = 20240401;
     st.serial = 53120;
     for (int s = 1; s < NSENSOR; s++) {
         st.y_zero[s] = 100 + 10 * s;  st.y_full[s] = st.y_zero[s] + 16000;
@@ -218,8 +217,6 @@ static int do_read(int id, int *value)
     case 2: *value = 20240401; return NORMAL;         /* REL_DATE */
     case 3: *value = cmd_map; return NORMAL;          /* CMD_MAP */
     case 4: *value = st.serial; return NORMAL;        /* SERIAL */
-    case 10: *value = measuring; return NORMAL;       /* CUR_STATE */
-    case 12: *value = st.val[MEAS_END_FLAG]; return NORMAL;
     }
     if (id < 15 || (p = param_of(id)) < 0) return INVALID_ADDRESS;
     switch (p) {
@@ -256,7 +253,7 @@ static int do_write(int id, int value)
         unlock = 0;
         return INVALID_OPERATION;
     }
-    if (id < 15) return id == 11 || id > 12 ? INVALID_ADDRESS : INVALID_OPERATION;
+    if (id < 15) return INVALID_OPERATION;            /* the system IDs are read-only */
     if ((p = param_of(id)) < 0) return INVALID_ADDRESS;
     switch (p) {
     case CHK_Y_AD: case CHK_Z_AD: case Y_CALIB_ZERO: case Y_CALIB_FULL: case Z_CALIB_ZERO:
