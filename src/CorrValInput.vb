@@ -3,7 +3,7 @@ Public Class CorrValInput
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         Dim var As Double
         var = CDbl(MeasValTxtBox.Text)
-        ' A zero measured value stores nothing, yet OK is still returned.
+        ' A zero measured value stores nothing and returns Cancel, so no pair is listed.
         If var <> 0 Then
             ' Both arrays keep old entries and grow together; with 3 list items the new pair goes
             ' at index 3.
@@ -11,9 +11,11 @@ Public Class CorrValInput
             ReDim Preserve HrMeasVal(HrCorrVal.HrValLstBox.Items.Count)
             HrRealVal(HrCorrVal.HrValLstBox.Items.Count) = CDbl(TrueValTxtBox.Text)
             HrMeasVal(HrCorrVal.HrValLstBox.Items.Count) = CDbl(MeasValTxtBox.Text)
+            Me.DialogResult = System.Windows.Forms.DialogResult.OK
+        Else
+            Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
         End If
 
-        Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
 

@@ -40,6 +40,8 @@ Public Class HrCorrVal
             b = HrRealVal(0) - HrTmpVal(0)
         Else
             MainForm.ResultBox.Text = "パラメータ不足"
+            Close()
+            Exit Sub
         End If
 
         ' Converts to fixed point with 65536 = 1.0, so a slope of 1.02 becomes 66846.72 and is

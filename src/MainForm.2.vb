@@ -146,8 +146,8 @@ Partial Public Class MainForm
                 Application.DoEvents()
             Next i
 
-            ' Zeroed for all five file slots only on the successful-init path.
-            For i = 0 To 4 Step 1
+            ' Zeroed for all five sensors only on the successful-init path.
+            For i = 1 To 5 Step 1
                 Y_CalibParam(i) = 0
                 Z_CalibParam(i) = 0
             Next i

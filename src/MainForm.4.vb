@@ -507,8 +507,8 @@ Partial Public Class MainForm
             End If
             Application.DoEvents()
         Next k
-        ' Both sets of five calibration parameters are cleared on every connect.
-        For k = 0 To 4
+        ' Both sets of five calibration parameters (sensors 1 to 5) are cleared on every connect.
+        For k = 1 To 5
             Y_CalibParam(k) = 0
             Z_CalibParam(k) = 0
         Next k

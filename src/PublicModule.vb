@@ -4,9 +4,10 @@ Module PublicModule
     Public Y_AdFull As Integer
     ''' <summary>
     ''' Every array here declared with bound 4 holds five entries, indices 0 to 4, one per stored
-    ''' result.
+    ''' result. The calibration marks Y_CalibParam and Z_CalibParam are indexed by sensor number 1
+    ''' to 5.
     ''' </summary>
-    Public Y_CalibParam(4) As Integer
+    Public Y_CalibParam(5) As Integer
     ''' <summary>
     ''' Each slot starts as Nothing, so a curve's Short array must be assigned before it is indexed.
     ''' </summary>
@@ -15,7 +16,7 @@ Module PublicModule
 
     Public Z_AdZero As Integer
     Public Z_AdFull As Integer
-    Public Z_CalibParam(4) As Integer
+    Public Z_CalibParam(5) As Integer
     Public z(4)() As Short
     Public Z_Factor As Integer
 

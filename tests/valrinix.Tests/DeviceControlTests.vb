@@ -15,11 +15,11 @@ Public Class DeviceControlTests
         Return value
     End Function
 
-    ''' <summary>装置制御 > センサ校正 under command map 1 (Cmd.Inf) and 2 (Cmd.Clb).</summary>
+    ''' <summary>装置制御 > センサ校正 under command map 1 (Cmd.Inf) and 2 (Cmd.Clb), for the first and the last sensor.</summary>
     <Theory>
-    <InlineData(1)>
-    <InlineData(2)>
-    Public Sub CalibrationStoresZeroAndFullForTheSensor(ByVal map As Integer)
+    <InlineData(1, 1)>
+    <InlineData(2, 5)>
+    Public Sub CalibrationStoresZeroAndFullForTheSensor(ByVal map As Integer, ByVal sensor As Integer)
         Ui.Run(Sub()
                    program.RestartDevice(map)
                    Dim ids As Type = If(map = 1, GetType(CMD_ID_V1), GetType(CMD_ID_V2))
@@ -27,6 +27,8 @@ Public Class DeviceControlTests
                    Dim live, calibMode As String
                    Dim shown As String() = New String(2) {}
                    Ui.OnOpen(Of CalibDialog)(Sub(d)
+                                                 DirectCast(Ui.Field(d, "_SenNumUpDn").GetValue(d), NumericUpDown).Value = sensor
+                                                 d.YAxisAdTxt.Text = ""
                                                  Ui.WaitFor(Function() d.YAxisAdTxt.Text <> "", 5)
                                                  live = d.YAxisAdTxt.Text
                                                  If map = 2 Then calibMode = Read(CMD_ID_V2.IN_SEN_CALIB).ToString()
@@ -56,7 +58,10 @@ Public Class DeviceControlTests
                    ' 登録 saved the calibration: it is still there after a restart
                    Dim zero As Integer = PublicModule.Y_AdZero
                    program.RestartDevice(map)
+                   Assert.Equal(sensor, PublicModule.SenNum)
                    Assert.Equal(zero, PublicModule.Y_AdZero)
+                   Assert.Equal(0, ParamWrite(id("CUR_SENSOR"), 1))
+                   Assert.Equal(0, ParamWrite(id("WRITE_EEP"), 1))
                    program.RestartDevice()
                End Sub)
     End Sub
@@ -125,6 +130,8 @@ Public Class DeviceControlTests
     Private Sub Correct(ByVal pairs(,) As Double)
         PublicModule.HrCorr1 = 65536
         PublicModule.HrCorr2 = 0
+        Assert.Equal(0, ParamWrite(CMD_ID_V2.HR_CORR1, 65536))
+        Assert.Equal(0, ParamWrite(CMD_ID_V2.HR_CORR2, 0))
         Ui.OnOpen(Of HrCorrVal)(Sub(d)
                                     While d.HrValLstBox.Items.Count > 0
                                         d.HrValLstBox.SelectedIndex = 0
@@ -166,18 +173,23 @@ Public Class DeviceControlTests
                End Sub)
     End Sub
 
-    ''' <summary>The fit's branches: no pair, two pairs, three or more (least squares).</summary>
+    ''' <summary>
+    ''' The fit's branches: no pair (a pair with a zero measured value is refused and not listed),
+    ''' which writes nothing; two pairs; three or more (least squares).
+    ''' </summary>
     <Theory>
-    <InlineData(0, 0, 0)>
+    <InlineData(0, 65536, 0)>
     <InlineData(2, 72818, -218453)>
     <InlineData(3, 65318, 165473)>
     Public Sub HardnessFitBranches(ByVal count As Integer, ByVal slope As Integer, ByVal offset As Integer)
         Dim all(,) As Double = {{50, 48}, {60, 57}, {70, 68}}
         Dim pairs(count - 1, 1) As Double
         Array.Copy(all, pairs, count * 2)
+        If count = 0 Then pairs = New Double(,) {{50, 0}}
         Ui.Run(Sub()
                    program.Form.ResultBox.Text = ""
                    Correct(pairs)
+                   Assert.Equal(count, Global.valrinix.My.MyProject.Forms.HrCorrVal.HrValLstBox.Items.Count)
                    Assert.Equal(If(count = 0, "パラメータ不足", ""), program.Form.ResultBox.Text)
                    Assert.Equal(slope, Read(CMD_ID_V2.HR_CORR1))
                    Assert.Equal(offset, Read(CMD_ID_V2.HR_CORR2))
