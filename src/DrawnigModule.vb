@@ -31,9 +31,9 @@ Module DrawnigModule
         ' and dz1, so plotting from 0 is complete.
         For mi = dnOld To DataPoint - 1
             dx1(mi) = YDist * mi / dnum
-            ' Scales y(0) by MaxLod over the zero-to-full span; 500 with span 1000 and MaxLod 200
-            ' gives 100.
-            dy1(mi) = y(0)(mi) * MaxLod / (Y_AdFull - Y_AdZero)
+            ' Scales y(0) by the stress full scale YFullSc over the zero-to-full span; 500 with span
+            ' 1000 and YFullSc 200 gives 100.
+            dy1(mi) = y(0)(mi) * YFullSc / (Y_AdFull - Y_AdZero)
         Next
         MainForm.ScatterGraph1.Plots(0).PlotXY(dx1, dy1, 0, DataPoint - 1)
 

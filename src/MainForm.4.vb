@@ -340,6 +340,8 @@ Partial Public Class MainForm
             ' LastIndexOf returns -1 when there is no backslash, so Substring(0) keeps the whole
             ' name.
             DFileTxtBox1.Text = Fname.Substring(ii + 1)
+            ' The cursor position of the run is saved into the file the run wrote.
+            FileName(0) = Fname
             YSpdTxtBox1.Text = YSpeed(0).ToString()
             YDstTxtBox1.Text = Distance(0).ToString()
             StaLodTxtBox1.Text = ZStartLoad(0).ToString()

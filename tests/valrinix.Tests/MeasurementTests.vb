@@ -192,6 +192,26 @@ Public Class MeasurementTests
     End Sub
 
     <Fact>
+    Public Sub LiveStressTraceUsesTheStressFullScale()
+        Ui.Run(Sub()
+                   ' the device's stress full scale (10 kgf) differs from its load full scale (20 kgf)
+                   Configure(0, 1, 100, 3, 100, 500)
+                   Assert.NotEqual(PublicModule.YFullSc, PublicModule.MaxLod)
+                   Dim counts As Short() = {0, 1000, -500}
+                   PublicModule.y(0) = counts
+                   PublicModule.z(0) = New Short(2) {}
+                   ReDim PublicModule.dx1(2), PublicModule.dy1(2), PublicModule.dz1(2)
+                   PublicModule.DataPoint = 3
+                   PublicModule.dnOld = 0
+                   PublicModule.dnum = 3
+                   DrawnigModule.drawData()
+                   For i As Integer = 0 To 2
+                       Assert.Equal(counts(i) / (PublicModule.Y_AdFull - PublicModule.Y_AdZero) * PublicModule.YFullSc, PublicModule.dy1(i), 9)
+                   Next
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ParamSaveRoundsTheDistanceUpAndCapsItAtYDist()
         Ui.Run(Sub()
                    Dim distance = Function(points As Integer) As Integer
