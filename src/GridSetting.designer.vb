@@ -104,7 +104,7 @@ Partial Class GridSetting
         Me.XGridUpDn.Enabled = False
         Me.XGridUpDn.Increment = New Decimal(New Integer() {1, 0, 0, 131072})
         Me.XGridUpDn.Location = New System.Drawing.Point(182, 13)
-        Me.XGridUpDn.Maximum = New Decimal(New Integer() {30, 0, 0, 0})
+        Me.XGridUpDn.Maximum = New Decimal(New Integer() {1000, 0, 0, 0})
         Me.XGridUpDn.Minimum = New Decimal(New Integer() {1, 0, 0, 131072})
         Me.XGridUpDn.Name = "XGridUpDn"
         Me.XGridUpDn.Size = New System.Drawing.Size(50, 19)
@@ -149,7 +149,7 @@ Partial Class GridSetting
         Me.YGridUpDn.Enabled = False
         Me.YGridUpDn.Increment = New Decimal(New Integer() {1, 0, 0, 131072})
         Me.YGridUpDn.Location = New System.Drawing.Point(182, 13)
-        Me.YGridUpDn.Maximum = New Decimal(New Integer() {30, 0, 0, 0})
+        Me.YGridUpDn.Maximum = New Decimal(New Integer() {1000, 0, 0, 0})
         Me.YGridUpDn.Minimum = New Decimal(New Integer() {1, 0, 0, 131072})
         Me.YGridUpDn.Name = "YGridUpDn"
         Me.YGridUpDn.Size = New System.Drawing.Size(50, 19)

@@ -11,7 +11,7 @@ Public Class GridSetting
                 XAutoGrid = True                                    'X軸AutoGridをTureにする
             Else
                 XAutoGrid = False                               'X軸AutoGridをフォルスにする
-                ' The value is 0.01 to 30 mm in steps of 0.01.
+                ' The value is 0.01 to 1000 mm in steps of 0.01.
                 MainForm.XAxis1.MajorDivisions.Interval = XGridUpDn.Value   'X軸のグリッド値を更新する
             End If
         Else
@@ -26,7 +26,7 @@ Public Class GridSetting
                 YAutoGrid = True                                'Y軸AutoGridをTrueにする
             Else
                 YAutoGrid = False
-                ' The value is 0.01 to 30 kgf in steps of 0.01.
+                ' The value is 0.01 to 1000 in steps of 0.01, in kgf or, for a range below 1 kgf, gf.
                 MainForm.YAxis1.MajorDivisions.Interval = YGridUpDn.Value   'Y軸のグリッド値を更新する
             End If
         Else
@@ -77,8 +77,8 @@ Public Class GridSetting
     End Sub
 
     ''' <summary>
-    ''' Fills the dialog from the current chart and flags. The spin box accepts only 0.01 to 30, so
-    ''' assigning an axis interval outside that range throws before any checkbox is set.
+    ''' Fills the dialog from the current chart and flags. The spin boxes take 0.01 to 1000, which
+    ''' holds every automatic spacing, in gf too.
     ''' </summary>
     Private Sub GridSetting_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '*********************************************************************************************************

@@ -73,11 +73,12 @@ Partial Public Class MainForm
             MinX = 0
             MaxX = 0
             For i = 0 To 4
+                StaDp(i) = 0
+                EndDp(i) = 0
                 If DFileChkBox(i).Checked = True Then
                     If DatMaxX(i) > MaxX Then MaxX = DatMaxX(i)
+                    EndDp(i) = NumPoints(i) - 1
                 End If
-                StaDp(i) = 0
-                EndDp(i) = NumPoints(i) - 1
             Next
             XAxis1.Mode = AxisMode.AutoScaleExact
         Else

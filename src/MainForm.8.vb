@@ -16,15 +16,11 @@ Partial Public Class MainForm
         Dim ScaleXmin() As Short = New Short(1) {}
         Dim ScaleYmin() As Short = New Short(1) {}
 
-        ' Ranges below 1 kgf are printed in gf. For example, a MaxData of 0.25 is printed as
-        ' 250.00.
-        If MaxData < 1.0 Then
-            Z_Expand = 1000.0
-            MaxData = MaxData * Z_Expand
-            MinData = MinData * Z_Expand
+        ' Ranges below 1 kgf are printed in gf, as the screen shows them: drawFrameA has already
+        ' scaled MaxData and MinData by Z_Expand, so a range up to 0.25 kgf is printed as 250.00.
+        If Z_Expand = 1000.0 Then
             PrintStr = "F (gf)"
         Else
-            Z_Expand = 1.0
             PrintStr = "F (kgf)"
         End If
 
@@ -41,12 +37,6 @@ Partial Public Class MainForm
         FCdStart.X = xPos
         FCdStart.Y = 15 + yPos
         g.DrawString(PrintStr, PFont, Brushes.Black, FCdStart)
-
-        ' MaxData and MinData are restored before the grid is drawn, so the grid and PrintData
-        ' scale with the unscaled range. Z_Expand keeps the value set here, and the mouse zoom
-        ' reads it.
-        MaxData /= Z_Expand
-        MinData /= Z_Expand
 
         PrintStr = MinX.ToString("#0.000")
         FCdStart.X = 35 + xPos
@@ -160,7 +150,7 @@ Partial Public Class MainForm
 
             ' ************  plot displacement for y  *************
             If YDispFlag Then
-                YD = y(xn) / YFullCnt(index) * YFullScale(index)
+                YD = y(xn) / YFullCnt(index) * YFullScale(index) * Z_Expand
                 zn = CInt(gheight + yPos - (YD - MinData) / (MaxData - MinData) * gheight)
                 If zn > gheight + yPos Then
                     zn = gheight + yPos
@@ -182,7 +172,7 @@ Partial Public Class MainForm
 
             ' ************  plot displacement for z  *************
             If ZDispFlag Then
-                ZD = z(xn) / ZFullCnt(index) * ZFullScale(index)
+                ZD = z(xn) / ZFullCnt(index) * ZFullScale(index) * Z_Expand
                 zn = CInt(gheight + yPos - (ZD - MinData) / (MaxData - MinData) * gheight)
                 If zn > gheight + yPos Then
                     zn = gheight + yPos
@@ -233,7 +223,12 @@ Partial Public Class MainForm
 
     Private Sub PrintPreviewToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintPreviewToolStripMenuItem.Click
 
+        ' Mono's preview installs its own print controller only where none is set, and leaves it
+        ' on the document; the printer's controller is put back afterwards.
+        Dim controller As System.Drawing.Printing.PrintController = PrintDocument.PrintController
+        PrintDocument.PrintController = Nothing
         PrintPreviewDialog.ShowDialog()
+        PrintDocument.PrintController = controller
 
     End Sub
 
@@ -407,7 +402,8 @@ Partial Public Class MainForm
             ' 3.0.
             CursorPos = ScatterGraph1.PointToVirtual(mousePoint1).X * _
                             (MaxX - MinX) + MinX
-            CursorPoint(CursorNo) = CInt(CursorPos)
+            ' The clicked point's sample index is derived from CursorPos by a move by points.
+            CursorPoint(CursorNo) = 0
             drawCursor(True, CursorPos)
 
             dispCursorValue()
@@ -465,9 +461,9 @@ Partial Public Class MainForm
                 mousePoint2.Y = PlotArea1.Y + PlotArea1.Height
             End If
 
-            ' Moves the real mouse pointer back inside the plot area, which keeps the drag
-            ' confined to the plot.
-            Cursor.Position = ScatterGraph1.PointToScreen(mousePoint2)
+            ' Moves the real mouse pointer back inside the plot area when it left it, which keeps
+            ' the drag confined to the plot.
+            If mousePoint2 <> e.Location Then Cursor.Position = ScatterGraph1.PointToScreen(mousePoint2)
 
             ' DrawReversibleFrame works in screen coordinates. Width and Height turn negative when
             ' dragging left or up.
@@ -496,7 +492,8 @@ Partial Public Class MainForm
             RatioP1 = ScatterGraph1.PointToVirtual(mousePoint1)
             CursorPos = RatioP1.X * _
                         (MaxX - MinX) + MinX
-            CursorPoint(CursorNo) = CInt(CursorPos)
+            ' The clicked point's sample index is derived from CursorPos by a move by points.
+            CursorPoint(CursorNo) = 0
             drawCursor(True, CursorPos)
             dispCursorValue()
         Else

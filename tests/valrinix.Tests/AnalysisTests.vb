@@ -119,7 +119,10 @@ Public Class AnalysisTests
     Public Sub RangeBoxesSwapReversedLimitsPickTheGridStepAndTheUnit()
         Dim file As String = FilePath("ranges.dranebex")
         Write1000(file, 60, 1)
+        Dim larger As String = FilePath("larger.dranebex")
+        Write1000(larger, 120, 100)
         Ui.Run(Sub()
+                   Open(1, larger)
                    Open(0, file)
                    ShowOnly(0)
                    PublicModule.XGridDisp = True
@@ -139,7 +142,12 @@ Public Class AnalysisTests
                    Ui.Invoke(F, "XDspMaxTxtBox_Leave", Nothing, EventArgs.Empty)
                    Assert.Equal(5.0, F.XAxis1.MajorDivisions.Interval, 9)
 
-                   ' stress alone stays below 1 kgf and is shown in gf; load alone is in kgf
+                   ' stress alone stays below 1 kgf and is shown in gf, over the automatic range
+                   ' too, which leaves out the larger record of the unchecked slot 2; load alone is
+                   ' in kgf
+                   F.XDspMaxTxtBox.Text = ""
+                   F.XDspMinTxtBox.Text = ""
+                   F.RedrawBtn.PerformClick()
                    F.ZDspBtn.PerformClick()
                    Assert.Equal("F (gf)", F.YAxis1.Caption)
                    Assert.False(F.ScatterGraph1.Plots(5).Visible)
@@ -164,8 +172,17 @@ Public Class AnalysisTests
                    Dim minData As Double = PublicModule.MinData
                    Dim maxData As Double = PublicModule.MaxData
                    ' from 25 % to 75 % across, 80 % down to 20 % up, of 0 to 2 mm
+                   Dim moves As Integer = 0
+                   Dim counter As MouseEventHandler = Sub() moves += 1
+                   AddHandler F.ScatterGraph1.MouseMove, counter
                    Mouse("OnMouseDown", F.ScatterGraph1, 0.25, 0.8)
                    Mouse("OnMouseMove", F.ScatterGraph1, 0.75, 0.2)
+                   ' a move inside the plot leaves the pointer where it is, so no further move follows
+                   For i As Integer = 1 To 20
+                       Application.DoEvents()
+                   Next
+                   RemoveHandler F.ScatterGraph1.MouseMove, counter
+                   Assert.Equal(1, moves)
                    Mouse("OnMouseUp", F.ScatterGraph1, 0.75, 0.2)
                    Assert.True(PublicModule.MouseZoom)
                    Assert.Equal(0.5, F.XAxis1.Range.Minimum, 2)
@@ -205,11 +222,14 @@ Public Class AnalysisTests
                    Assert.True(steps >= 1 AndAlso Math.Abs(steps - Math.Round(steps)) < 0.001, F.XValTxtBox.Text)
                    F.MovRdoBtn2.Checked = True
                    Assert.True(F.MovUpDn2.Enabled And Not F.MovUpDn1.Enabled)
+                   ' a click, then points from the clicked sample
+                   Mouse("OnMouseDown", F.ScatterGraph1, 0.5, 0.5)
+                   Mouse("OnMouseUp", F.ScatterGraph1, 0.5, 0.5)
                    Dim before As Double = cursorAt()
                    Ui.After(50, Sub() Ui.Invoke(F.MovLeftBtn, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
                    Ui.Invoke(F.MovLeftBtn, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
                    Dim points As Double = (before - cursorAt()) * 60
-                   Assert.True(points >= 1 AndAlso Math.Abs(points - Math.Round(points)) < 0.001, F.XValTxtBox.Text)
+                   Assert.True(points >= 1 AndAlso points < 30 AndAlso Math.Abs(points - Math.Round(points)) < 0.001, F.XValTxtBox.Text)
                    F.MovRdoBtn1.Checked = True
 
                    ' back to 1 mm; the tab of a shown slot takes the cursor over
@@ -286,24 +306,23 @@ Public Class AnalysisTests
     <Fact>
     Public Sub GridSettingSetsTheGridAndItsSpacing()
         Dim file As String = FilePath("grid.dranebex")
-        Write1000(file, 120, 1)
+        Write1000(file, 60, 1)
         Ui.Run(Sub()
                    Open(0, file)
-                   ' The Y grid shown as at the start, and 0 to 2 mm set by hand so that the automatic Y
-                   ' range takes this file alone (an automatic X range also takes the unchecked
-                   ' slots): GridSetting_Load fails on a spacing outside its spin box's 0.01 to 30.
+                   ' The Y grid shown as at the start, over stress alone: below 1 kgf it is shown in
+                   ' gf, 0 to 590, with an automatic spacing of 100 gf.
                    PublicModule.YGridDisp = True
                    PublicModule.YAutoGrid = True
                    ShowOnly(0)
-                   F.XDspMaxTxtBox.Text = "2"
-                   F.XDspMinTxtBox.Text = "0"
-                   F.RedrawBtn.PerformClick()
+                   F.ZDspBtn.PerformClick()
+                   Assert.Equal(100.0, F.YAxis1.MajorDivisions.Interval, 9)
                    Dim answer = Sub(auto As Boolean)
                                     Ui.OnOpen(Of GridSetting)(Sub(d)
                                                                   d.XGridChkBox.Checked = True
                                                                   d.XGridAutoChkBox.Checked = auto
                                                                   d.XGridUpDn.Value = 0.25D
-                                                                  d.YGridChkBox.Checked = False
+                                                                  d.YGridAutoChkBox.Checked = auto
+                                                                  d.YGridUpDn.Value = 200D
                                                                   d.OK_Button.PerformClick()
                                                               End Sub)
                                     F.GridBtn.PerformClick()
@@ -311,17 +330,21 @@ Public Class AnalysisTests
                    answer(False)
                    Assert.True(F.XAxis1.MajorDivisions.GridVisible)
                    Assert.Equal(0.25, F.XAxis1.MajorDivisions.Interval, 9)
-                   Assert.False(F.YAxis1.MajorDivisions.GridVisible)
-                   ' automatic spacing over 0 to 2 mm
+                   Assert.True(F.YAxis1.MajorDivisions.GridVisible)
+                   Assert.Equal(200.0, F.YAxis1.MajorDivisions.Interval, 9)
+                   ' automatic spacing over 0 to 2 mm and 0 to 590 gf
                    answer(True)
                    Assert.Equal(0.5, F.XAxis1.MajorDivisions.Interval, 9)
+                   Assert.Equal(100.0, F.YAxis1.MajorDivisions.Interval, 9)
                    Ui.OnOpen(Of GridSetting)(Sub(d)
                                                  d.XGridChkBox.Checked = False
-                                                 d.YGridChkBox.Checked = True
+                                                 d.YGridChkBox.Checked = False
                                                  d.OK_Button.PerformClick()
                                              End Sub)
                    F.GridBtn.PerformClick()
                    Assert.False(F.XAxis1.MajorDivisions.GridVisible)
+                   Assert.False(F.YAxis1.MajorDivisions.GridVisible)
+                   ShowOnly(0)
                End Sub)
     End Sub
 
@@ -364,43 +387,70 @@ Public Class AnalysisTests
         Assert.StartsWith("1.0000, ", part(30))
     End Sub
 
+    ''' <summary>
+    ''' 印刷プレビュー, 印刷, 印刷プレビュー, then 印刷 of a record below 1 kgf: both previews render their
+    ''' page without printing it, and both prints reach the printer, after a preview too.
+    ''' </summary>
     <Fact>
     Public Sub PrintWritesTheReportAndPreviewRendersIt()
         Dim file As String = FilePath("print.dranebex")
         Write1000(file, 120, 100)
+        Dim small As String = FilePath("printgf.dranebex")
+        Write1000(small, 60, 1)
         Dim pdfs As String = If(Environment.GetEnvironmentVariable("PDF_OUT"), "/tmp/cups-pdf")
-        Dim before As Integer = If(Directory.Exists(pdfs), Directory.GetFiles(pdfs, "*.pdf").Length, 0)
+        Dim found = Function() If(Directory.Exists(pdfs), Directory.GetFiles(pdfs, "*.pdf"), New String() {})
+        Dim before As Integer = found().Length
         Dim pages As Integer = 0
         Ui.Run(Sub()
                    Open(0, file)
+                   Open(1, small)
                    ShowOnly(0)
                    AddHandler F.PrintDocument.PrintPage, Sub() pages += 1
-                   ' Mono's print dialog, with the default printer chosen. (The print comes first:
-                   ' Mono's preview leaves its own print controller on the document.)
-                   Ui.OnOpen(Of Form)(Sub(d) d.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick(), "Print")
-                   F.PrintToolStripMenuItem.PerformClick()
-                   Assert.Equal(1, pages)
-                   Ui.OnOpen(Of PrintPreviewDialog)(Sub(d)
-                                                        Ui.WaitFor(Function() pages > 1, 10)
-                                                        d.Close()
-                                                    End Sub)
-                   F.PrintPreviewToolStripMenuItem.PerformClick()
-                   Assert.Equal(2, pages)
+                   Dim preview = Sub()
+                                     Dim shown As Integer = pages
+                                     Ui.OnOpen(Of PrintPreviewDialog)(Sub(d)
+                                                                          Ui.WaitFor(Function() pages > shown, 10)
+                                                                          d.Close()
+                                                                      End Sub)
+                                     F.PrintPreviewToolStripMenuItem.PerformClick()
+                                 End Sub
+                   ' Mono's print dialog, with the default printer chosen
+                   Dim print = Sub()
+                                   Ui.OnOpen(Of Form)(Sub(d) d.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick(), "Print")
+                                   F.PrintToolStripMenuItem.PerformClick()
+                               End Sub
+                   preview()
+                   print()
+                   preview()
+                   ' stress alone stays below 1 kgf: the screen and the print show it in gf
+                   ShowOnly(1)
+                   F.ZDspBtn.PerformClick()
+                   Assert.Equal("F (gf)", F.YAxis1.Caption)
+                   print()
+                   Assert.Equal(4, pages)
+                   ShowOnly(0)
                End Sub)
-        Dim pdf As String = Nothing
-        Ui.WaitFor(Function()
-                       Dim found As String() = If(Directory.Exists(pdfs), Directory.GetFiles(pdfs, "*.pdf"), New String() {})
-                       If found.Length > before Then pdf = found.OrderBy(Function(p) IO.File.GetLastWriteTime(p)).Last()
-                       Return pdf IsNot Nothing AndAlso New FileInfo(pdf).Length > 0
-                   End Function, 30)
-        Assert.NotNull(pdf)
-        Dim text As Process = Process.Start(New ProcessStartInfo("pdftotext", """" & pdf & """ -") With {.RedirectStandardOutput = True, .UseShellExecute = False})
-        Dim report As String = text.StandardOutput.ReadToEnd()
+        Dim run = Function(command As String, args As String) As String
+                      Dim p As Process = Process.Start(New ProcessStartInfo(command, args) With {.RedirectStandardOutput = True, .UseShellExecute = False})
+                      Dim output As String = p.StandardOutput.ReadToEnd()
+                      p.WaitForExit()
+                      Return output
+                  End Function
+        ' The print jobs are done, and their PDFs complete, once the CUPS queue is empty.
+        Assert.True(Ui.WaitFor(Function() found().Length >= before + 2 AndAlso run("lpstat", "-o").Trim() = "", 60))
+        Dim printed As String() = found().OrderBy(Function(p) IO.File.GetLastWriteTime(p)).ToArray()
+        Assert.Equal(before + 2, printed.Length)
+        Dim report As String = run("pdftotext", """" & printed(printed.Length - 2) & """ -")
         Assert.Contains("DRANEBEX-1000 Test Report", report)
         ' the slot's header values: date, speed, sampling rate
         Assert.Contains("2026-12-15", report)
         Assert.Contains("1.00 [mm/s]", report)
         Assert.Contains("60 [pt/s]", report)
+        Assert.Contains("F (kgf)", report)
+        ' 59 counts of 1000 for 10 kgf: 590 gf at the top of the range
+        report = run("pdftotext", """" & printed(printed.Length - 1) & """ -")
+        Assert.Contains("F (gf)", report)
+        Assert.Contains("590.00", report)
     End Sub
 
     <Fact>
