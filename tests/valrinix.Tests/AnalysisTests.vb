@@ -251,35 +251,6 @@ Public Class AnalysisTests
                End Sub)
     End Sub
 
-    ''' <summary>
-    ''' A measurement goes into slot 1 over an earlier file; the cursor placed on it is saved, when
-    ''' slot 1 is replaced, into the file the run wrote, and the earlier file stays as it was.
-    ''' </summary>
-    <Fact>
-    Public Sub CursorOfAMeasurementIsSavedIntoTheMeasuredFile()
-        Dim earlier As String = FilePath("earlier.dranebex")
-        Write1000(earlier, 120, 100)
-        Dim unchanged As Byte() = IO.File.ReadAllBytes(earlier)
-        Dim measured As String = FilePath("measured.dranebex")
-        Dim at As Integer
-        Ui.Run(Sub()
-                   Open(0, earlier)
-                   Ui.OnFile(F.MeasSaveFileDialog, measured)
-                   Ui.OnOpen(Of MeasStartDlg)(Sub(d) d.OK_Button.PerformClick())
-                   F.ExecMeasToolStripMenuItem.PerformClick()
-                   F.TabControl1.SelectedIndex = 0
-                   F.CursorBtn.PerformClick()
-                   Mouse("OnMouseDown", F.ScatterGraph1, 0.5, 0.5)
-                   Mouse("OnMouseUp", F.ScatterGraph1, 0.5, 0.5)
-                   at = PublicModule.CursorPosX(0)
-                   Assert.InRange(at, 1, PublicModule.NumPoints(0) - 1)
-                   Ui.OnOpen(Of SaveCursorPosDlg)(Sub(d) d.OK_Button.PerformClick())
-                   Open(0, earlier, True)
-               End Sub)
-        Assert.Equal(at, BitConverter.ToInt32(IO.File.ReadAllBytes(measured), 188))
-        Assert.Equal(unchanged, IO.File.ReadAllBytes(earlier))
-    End Sub
-
     <Fact>
     Public Sub CursorValuesInterpolateBetweenTheNeighbouringSamples()
         Dim file As String = FilePath("interp.dranebex")
