@@ -15,20 +15,22 @@ Public Class ExitTests
 
     ''' <summary>
     ''' Runs the program in folder with a new device, and script, a bash script that drives it ($w
-    ''' its window, $app its process); returns the last line the script prints.
+    ''' its window, $app its process); returns the last line the script prints, or Nothing when the
+    ''' script did not end within its two minutes.
     ''' </summary>
     Private Function RunProgram(ByVal folder As String, ByVal script As String) As String
-        script = "mono ""$0"" & app=$!; " &
+        script = "mono ""$0"" >/dev/null 2>&1 & app=$!; " &
             "w=$(timeout 60 xdotool search --sync --onlyvisible --pid $app --name 'DRANEBEX-1000 Data Analysis' | tail -1); " &
-            script
-        Dim start As New ProcessStartInfo("xvfb-run", "-a -s ""-screen 0 1280x1024x24"" timeout 120 bash -c """ & script.Replace("""", "\""").Replace("$", "\$") & """ """ & GetType(MainForm).Assembly.Location & """") With
-            {.UseShellExecute = False, .WorkingDirectory = folder, .RedirectStandardOutput = True}
+            "{ " & script & "; } > output"
+        Dim start As New ProcessStartInfo("xvfb-run", "-a -s ""-screen 0 1280x1024x24"" timeout -k 5 120 bash -c """ & script.Replace("""", "\""").Replace("$", "\$") & """ """ & GetType(MainForm).Assembly.Location & """") With
+            {.UseShellExecute = False, .WorkingDirectory = folder}
         start.EnvironmentVariables("CSRUSB_STATE") = Path.Combine(folder, "device.state")
         start.EnvironmentVariables.Remove("CSRUSB_UNPLUGGED")
-        Dim run As Process = Process.Start(start)
-        Dim output As String = run.StandardOutput.ReadToEnd().Trim()
-        run.WaitForExit()
-        Return output.Split(ChrW(10)).Last()
+        Using run As Process = Process.Start(start)
+            run.WaitForExit()
+        End Using
+        Dim output As String = Path.Combine(folder, "output")
+        Return If(File.Exists(output), File.ReadAllText(output).Trim().Split(ChrW(10)).Last(), Nothing)
     End Function
 
     <Fact>
