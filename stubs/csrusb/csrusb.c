@@ -11,8 +11,11 @@
  *   CSRUSB_CMDMAP     command map the device reports, 1 or 2 (default 2)
  *   CSRUSB_STATE      file that the EEPROM-save commands write and USBDrv_Init reads back
  *                     (default csrusb.state in the working directory)
- *   CSRUSB_UNPLUGGED  path of a file; while that file exists USBDrv_Init fails, as with the
- *                     instrument unplugged
+ *   CSRUSB_UNPLUGGED  path of a file; while that file exists USBDrv_Init, USBDrv_Write and
+ *                     USBDrv_Read fail, as with the instrument unplugged; plugged in again, it
+ *                     starts up idle
+ *   CSRUSB_CHUNK      the most bytes one USBDrv_Read hands over (default: a whole packet); the
+ *                     rest of a longer packet comes with the next reads
  */
 #include <pthread.h>
 #include <stdio.h>
@@ -55,6 +58,7 @@ static struct {
 } st;
 
 static int cmd_map = 2;
+static int chunk;
 static int unlock;           /* serial-number unlock sequence: writes &HA500, &HA501, &HA502 */
 static int y_busy, z_busy, el_busy, y_acc, z_acc;
 static volatile int measuring;
@@ -299,13 +303,21 @@ static int do_write(int id, int value)
     return NORMAL;
 }
 
+static int unplugged(void)
+{
+    const char *path = getenv("CSRUSB_UNPLUGGED");
+    return path && *path && access(path, F_OK) == 0;
+}
+
 int USBDrv_Init(void)
 {
-    const char *unplugged = getenv("CSRUSB_UNPLUGGED");
-    if (unplugged && *unplugged && access(unplugged, F_OK) == 0) return 0;
-    const char *map = getenv("CSRUSB_CMDMAP");
+    if (unplugged()) return 0;
+    const char *map = getenv("CSRUSB_CMDMAP"), *size = getenv("CSRUSB_CHUNK");
     pthread_mutex_lock(&lock);
     cmd_map = map && atoi(map) == 1 ? 1 : 2;
+    chunk = size ? atoi(size) : 0;
+    measuring = 0;
+    drop_data_packets();
     load_state();
     srand((unsigned)time(NULL));
     pthread_mutex_unlock(&lock);
@@ -322,6 +334,7 @@ int USBDrv_Write(const unsigned char *buf, int len, int *written)
 {
     unsigned char reply[9] = { 9, 2 };
     int code, value = 0, id = len >= 6 ? buf[4] << 8 | buf[5] : 0;
+    if (unplugged()) return 0;
     pthread_mutex_lock(&lock);
     if (len < 8 || buf[0] != len) code = PKT_SMALL;
     else if (buf[1] != 1) code = PKT_INVALID_TYPE;
@@ -339,16 +352,23 @@ int USBDrv_Write(const unsigned char *buf, int len, int *written)
     return 1;
 }
 
-/* Fills the caller's buffer with the next pending packet, or reports 0 bytes. */
+/* Fills the caller's buffer with the next pending packet, or its next chunk, or reports 0 bytes. */
 int USBDrv_Read(unsigned char *buf, int len, int *read)
 {
+    *read = 0;
+    if (unplugged()) return 0;
     pthread_mutex_lock(&lock);
     Packet *p = q_head;
-    *read = 0;
-    if (p) {
+    if (chunk > 0 && chunk < len) len = chunk;
+    if (p && p->len > len) {
+        *read = len;
+        memcpy(buf, p->buf, len);
+        p->len -= len;
+        memmove(p->buf, p->buf + len, p->len);
+    } else if (p) {
         q_head = p->next;
         if (!q_head) q_tail = NULL;
-        *read = p->len < len ? p->len : len;
+        *read = p->len;
         memcpy(buf, p->buf, *read);
         free(p);
     }
