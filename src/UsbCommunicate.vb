@@ -15,6 +15,15 @@ Public Class UsbCommunicate
     Private syncdAnswerQ As Queue = Queue.Synchronized(answerQueue)
     Private syncdDataQ As Queue = Queue.Synchronized(dataQueue)
     Private syncdTcDataQ As Queue = Queue.Synchronized(dataTcQueue)
+    ''' <summary>
+    ''' Set by DriverOpen; the receive thread waits on it while the driver is not Opened.
+    ''' </summary>
+    Private driverOpened As New Threading.AutoResetEvent(False)
+    ''' <summary>
+    ''' True while DataBufferingMeas holds the first part of a measurement packet, so the next chunk,
+    ''' however short, goes on to it.
+    ''' </summary>
+    Private measPending As Boolean
 
     Public timeoutInfo As New UsbTimeoutInfo
     Public driverInfo As New UsbDriverInfo
@@ -137,20 +146,21 @@ Public Class UsbCommunicate
                 Return False
             Else
                 ' Status must be Opened before the thread starts, because tUsbReceive checks it
-                ' first and sleeps forever when it is not Opened.
+                ' first and waits for the next open when it is not Opened.
                 driverInfo.Status = UsbDriverInfo.DriverState.Opened
 
                 'At First Driver Open, work for next
                 commandInfo.State = UsbCommandInfo.CommandState.Idle
 
                 Debug.WriteLine(receiveThread.ThreadState)
-                ' A thread that has already started and is running is left alone.
+                ' A thread that has already started waits after a read error or a closed driver;
+                ' it reads again from this open.
                 If receiveThread.ThreadState And Threading.ThreadState.Unstarted Then
                     receiveThread.Start()
                 ElseIf receiveThread.ThreadState And Threading.ThreadState.Suspended Then
                     receiveThread.Start()
                 Else
-                    '  Nothing to do
+                    driverOpened.Set()
                 End If
                 Debug.WriteLine(receiveThread.ThreadState)
 
@@ -199,8 +209,7 @@ Public Class UsbCommunicate
     Private Function MakeCommand(ByRef bytData() As Byte, ByRef sendInfo As SendCommandInfo) As Integer
 
         bytData(1) = PacketType.Command
-        ' CByte throws OverflowException when ID is outside 0..255.
-        bytData(2) = CByte(sendInfo.ID)
+        bytData(2) = CByte(sendInfo.ID And &HFF)
         bytData(3) = sendInfo.Operation
 
         Dim id(1) As Byte
@@ -321,8 +330,8 @@ Public Class UsbCommunicate
 
     ''' <summary>
     ''' Reads up to PacketSizeMax bytes at a time and hands each chunk to the reassembler for its
-    ''' header format. Once the driver is not Opened or a read fails, the thread sleeps forever and
-    ''' reads nothing more.
+    ''' header format. Once the driver is not Opened or a read fails, the thread reads nothing more
+    ''' until DriverOpen opens the driver again.
     ''' </summary>
     Private Sub tUsbReceive()
         ' Only this thread touches this 1025-byte buffer, which is one byte larger than the read
@@ -338,9 +347,10 @@ Public Class UsbCommunicate
                     Array.Copy(workData, tmp, ur_len)
                     If (0 < ur_len) Then                ' read OK and data available
                         ' Chunks longer than 12 bytes, or exactly 12 bytes with a zero first byte,
-                        ' carry a two-byte length header. Shorter chunks, and 12-byte chunks with
+                        ' carry a two-byte length header, and so does the rest of a measurement
+                        ' packet that came in part. Other shorter chunks, and 12-byte chunks with
                         ' a nonzero first byte, use the one-byte header.
-                        If (12 < ur_len) Or ((ur_len = 12) And (workData(0) = 0)) Then
+                        If measPending Or (12 < ur_len) Or ((ur_len = 12) And (workData(0) = 0)) Then
                             DataBufferingMeas(tmp, ur_len)
                         Else
                             DataBuffering(tmp, ur_len)
@@ -354,11 +364,11 @@ Public Class UsbCommunicate
                     ' Because the status is no longer Opened, Send stops writing too.
                     driverInfo.Status = UsbDriverInfo.DriverState.ReadError
                     Debug.WriteLine("USB DRIVER 読み出しミス  [UsbCommunicate::tUsbReceive]")
-                    Threading.Thread.Sleep(Threading.Timeout.Infinite)
+                    driverOpened.WaitOne()
                 End If
             Else
                 Debug.WriteLine("USB DRIVER 開いてない  [UsbCommunicate::tUsbReceive]")
-                Threading.Thread.Sleep(Threading.Timeout.Infinite)
+                driverOpened.WaitOne()
             End If
         End While
     End Sub
@@ -416,8 +426,9 @@ Public Class UsbCommunicate
             Case Is < recvIndex
                 ' Example: a 5-byte packet followed by 3 bytes of an 8-byte one. The 5 bytes are
                 ' queued and the 3 are moved to the front, so pLen becomes 8 and recvIndex 3, and
-                ' the loop ends to wait for the rest.
-                While 0 < pLen AndAlso pLen < recvIndex
+                ' the loop ends to wait for the rest. A complete packet left at the front is queued
+                ' too.
+                While 0 < pLen AndAlso pLen <= recvIndex
                     '   データが多い
                     Debug.WriteLine("long  [UsbCommunicate::DataBuffering]")
                     '   先頭からpLen分を切り出してエンキュー
@@ -466,8 +477,9 @@ Public Class UsbCommunicate
 
         Array.Copy(data, 0, recvBuffering, recvIndex, length)
 
-        ' Taken from the first two bytes of the incoming chunk; e.g. 01 10 gives 272.
-        duplexPLen = data(0) * &H100 + data(1)
+        ' Taken from the first two bytes of the buffer, the oldest unfinished packet's or the new
+        ' chunk's; e.g. 01 10 gives 272.
+        duplexPLen = recvBuffering(0) * &H100 + recvBuffering(1)
 
         recvIndex = recvIndex + length
 
@@ -504,7 +516,7 @@ Public Class UsbCommunicate
                 '   エンキューせず、次のデータを待つ
 
             Case Is < recvIndex
-                While 0 < duplexPLen AndAlso duplexPLen < recvIndex
+                While 0 < duplexPLen AndAlso duplexPLen <= recvIndex
                     '   データが多い
                     '   先頭からpLen分を切り出してエンキュー
                     dataQueueingMeas(recvBuffering, duplexPLen)
@@ -524,6 +536,7 @@ Public Class UsbCommunicate
                     recvIndex = 0
                 End If
         End Select
+        measPending = 0 < recvIndex
     End Sub
 #End Region
 
