@@ -312,15 +312,16 @@ Partial Public Class MainForm
         Dim RcvSubAddr As Integer
         Dim tmp As Boolean
 
-        RcvSubAddr = 0
+        RcvSubAddr = -1
         ' Sends the read again until the reply's sub-address matches ParamID, so replies for other
         ' IDs are thrown away.
         Do Until ParamID = RcvSubAddr
             Status = UsbComm.SendReadCommand(ParamID, SubAddr)
             ' Status 0 and 1 are both taken as a sent command. Any other value shows the error and
-            ' the loop sends again.
+            ' the read fails.
             If Status <> 0 And Status <> 1 Then
                 ResultBox.Text = "コマンド 書き込みエラー"
+                Return False
             Else
                 tmp = False
                 Status = 1
@@ -332,7 +333,8 @@ Partial Public Class MainForm
         Debug.Write(ParamID)
         Debug.Write(" ")
         Debug.WriteLine(RcvSubAddr)
-        Return True
+        ' The read succeeds only when the device's reply code is 0.
+        Return Status = 0
     End Function
 
     Private Sub MeasTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MeasTimer.Tick
@@ -452,21 +454,24 @@ Partial Public Class MainForm
 
     Private Sub StopBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StopBtn.Click
         Dim res As Integer
+        Dim i As Integer
 
         ResultBox.Text = ""
         ' The stop command ID depends on CmdMap, the same as the reads. It is sent again until
-        ' ParamWrite returns 0.
+        ' ParamWrite returns 0, at most three times more.
         If CmdMap = 1 Then
             res = ParamWrite(&H50, 0)
-            Do Until res = 0
+            Do Until res = 0 Or i = 3
                 res = ParamWrite(&H50, 0)
                 ResultBox.Text = "測定停止エラー"
+                i = i + 1
             Loop
         Else
             res = ParamWrite(&H32, 0)
-            Do Until res = 0
+            Do Until res = 0 Or i = 3
                 res = ParamWrite(&H32, 0)
                 ResultBox.Text = "測定停止エラー"
+                i = i + 1
             Loop
         End If
         ' MeasEnd is also set here, not only by an end status word from the device.

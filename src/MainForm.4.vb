@@ -59,7 +59,7 @@ Partial Public Class MainForm
                 MeasSaveFileDialog.InitialDirectory = fpath + "\CALLARO\DRANEBEX-1000"
                 MeasSaveFileDialog.RestoreDirectory = False
             Else
-                OpenFileDialog.InitialDirectory = ""
+                MeasSaveFileDialog.InitialDirectory = ""
                 MeasSaveFileDialog.RestoreDirectory = True
             End If
 
@@ -134,6 +134,7 @@ Partial Public Class MainForm
             Application.DoEvents()
         End While
         If (MeasStartDlg.DialogResult = Windows.Forms.DialogResult.Cancel) Then
+            MeasTimer.Enabled = False
             Exit Sub
         End If
 
@@ -152,6 +153,7 @@ Partial Public Class MainForm
             Else
                 ResultBox.Text = "測定開始エラー"
             End If
+            MeasTimer.Enabled = False
             Exit Sub
         End If
 
@@ -444,8 +446,8 @@ Partial Public Class MainForm
             End If
 
             execFlg = True
-            ' Polls once a second until the status parameter reads 0. The load value read on each
-            ' pass only goes to debug output.
+            ' Polls once a second until the status parameter reads 0, and stops at a failed status
+            ' read. The load value read on each pass only goes to debug output.
             While (execFlg)
                 If (CmdMap = 1) Then
                     loadflag = ReadParam(58, 0, loadvalue)
@@ -454,6 +456,7 @@ Partial Public Class MainForm
                 End If
                 If (Not loadflag) Then
                     ResultBox.Text = "ばね定数測定問合せエラー"
+                    Exit Sub
                 End If
                 If (loadvalue = 0) Then
                     execFlg = False
@@ -606,6 +609,11 @@ Partial Public Class MainForm
 
         ' get information of the acquired file
         finfo = My.Computer.FileSystem.GetFileInfo(FileName(no))
+        ' Both headers are HEADER_LEN bytes long; a shorter file is not read.
+        If finfo.Length < HEADER_LEN Then
+            ResultBox.Text = "データファイルが正しくありません"
+            Exit Sub
+        End If
 
         ' create file stream
         fs = New System.IO.FileStream(FileName(no), IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Read)

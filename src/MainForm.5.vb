@@ -362,12 +362,13 @@ Partial Public Class MainForm
 		If Me.ScatterGraph1.Cursors(CursorNo).Visible = True Then
 			Me.XValTxtBox.Text = CursorPos.ToString("#0.000")
 			' This is the nearest sample index. Cursor 5.0 with YSpeed 10 and SampSpeed 100 gives
-			' x = 50. An index at or past NumPoints blanks the values.
+			' x = 50. An index below 0, or at or past NumPoints, blanks the values.
 			x = CInt(CursorPos / YSpeed(CursorNo) * SampSpeed(SampleSpeed(CursorNo) - 1))
-			If x < NumPoints(CursorNo) Then
+			If 0 <= x And x < NumPoints(CursorNo) Then
 				data(5) = (x * YSpeed(CursorNo) / SampSpeed(SampleSpeed(CursorNo) - 1))
-				If CursorPos <> data(5) Then
-					' Interpolation uses the neighbour on the cursor's side of sample x.
+				If CursorPos <> data(5) And 0 < x And x + 1 < NumPoints(CursorNo) Then
+					' Interpolation uses the neighbour on the cursor's side of sample x. At the
+					' first and the last sample the sample's own values are shown.
 					If CursorPos < data(5) Then
 						data(0) = ((x - 1) * YSpeed(CursorNo) / SampSpeed(SampleSpeed(CursorNo) - 1))
 						data(1) = data(5)

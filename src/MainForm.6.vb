@@ -129,9 +129,9 @@ Partial Public Class MainForm
                         EndDp(i) = 0
                     Else
                         ' If the start sample maps to a distance beyond X_Min_val, step back one
-                        ' sample so the trace reaches the left edge.
+                        ' sample so the trace reaches the left edge; sample 0 is the first.
                         wDis = StaDp(i) * YSpeed(i) / SampSpeed(SampleSpeed(i) - 1)
-                        If X_Min_val < wDis Then
+                        If X_Min_val < wDis And 0 < StaDp(i) Then
                             StaDp(i) = StaDp(i) - 1
                         End If
                         If EndDp(i) >= NumPoints(i) Then EndDp(i) = NumPoints(i) - 1
@@ -254,7 +254,8 @@ Partial Public Class MainForm
 
 
         If YGridDisp Then
-            If YAutoGrid Then
+            ' A flat or empty force range has no span to pick a step from, so the step stays.
+            If YAutoGrid And MinData < MaxData Then
                 wDiv = MaxData - MinData
                 wTmp = wDiv / 10 ^ (System.Math.Truncate(System.Math.Log10(wDiv)))
                 If wTmp < 2 Then
@@ -382,32 +383,37 @@ Partial Public Class MainForm
 
     Private Sub RedrawBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RedrawBtn.Click
         ' When Redraw button is pushed
-        If XDspMaxTxtBox.TextLength <> 0 Then
+        ' A box that holds no number is emptied and sets its limit to 0, as an empty box does.
+        If IsNumeric(XDspMaxTxtBox.Text) Then
             X_Max_val = CDbl(XDspMaxTxtBox.Text)
             XDspMaxTxtBox.Text = X_Max_val.ToString("#0.000")
         Else
             X_Max_val = 0
+            XDspMaxTxtBox.Text = ""
         End If
 
-        If XDspMinTxtBox.TextLength <> 0 Then
+        If IsNumeric(XDspMinTxtBox.Text) Then
             X_Min_val = CDbl(XDspMinTxtBox.Text)
             XDspMinTxtBox.Text = X_Min_val.ToString("#0.000")
         Else
             X_Min_val = 0
+            XDspMinTxtBox.Text = ""
         End If
 
-        If YDspMaxTxtBox.TextLength <> 0 Then
+        If IsNumeric(YDspMaxTxtBox.Text) Then
             Y_Max_val = CDbl(YDspMaxTxtBox.Text)
             YDspMaxTxtBox.Text = Y_Max_val.ToString("#0.000")
         Else
             Y_Max_val = 0
+            YDspMaxTxtBox.Text = ""
         End If
 
-        If YDspMinTxtBox.TextLength <> 0 Then
+        If IsNumeric(YDspMinTxtBox.Text) Then
             Y_Min_val = CDbl(YDspMinTxtBox.Text)
             YDspMinTxtBox.Text = Y_Min_val.ToString("#0.000")
         Else
             Y_Min_val = 0
+            YDspMinTxtBox.Text = ""
         End If
         ' A completed frame is marked -1 before ReDrawA. Every handler here follows this same
         ' order.

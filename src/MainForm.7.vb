@@ -208,19 +208,17 @@ Partial Public Class MainForm
         tw.WriteLine("DRANEBEX-1000 Test Report")
         tw.WriteLine()
         tw.Write("Meas Date,")
-        ' The Date and Time lines turn the whole 32-character buffer into a string. Its last 16
-        ' characters are still unset here only because Operator and Sample are filled afterwards.
-        ' Reordering these blocks would carry their text into these lines.
+        ' The Date and Time lines take the first 16 characters of the buffer.
         For i = 0 To 15
             StrData(i) = ChrW(DateStr(index)(i))
         Next
-        StrData2 = New String(StrData)
+        StrData2 = New String(StrData, 0, 16)
         tw.WriteLine(StrData2)
         tw.Write("Meas Time,")
         For i = 0 To 15
             StrData(i) = ChrW(TimeStr(index)(i))
         Next
-        StrData2 = New String(StrData)
+        StrData2 = New String(StrData, 0, 16)
         tw.WriteLine(StrData2)
         tw.Write("Operator,")
         For i = 0 To 31
@@ -313,7 +311,10 @@ Partial Public Class MainForm
         ' The logo is placed from the page edge, not the margins. It is drawn 204 by 48 units in
         ' printer units, by default hundredths of an inch.
         xpos = (e.PageBounds.Right) - 270
-        ygr.DrawImage(My.Resources.Logo, xpos, yPos, 204, 48)
+        ' My.Resources makes a new bitmap on each read, so this page's copy is disposed here.
+        Dim Logo As Image = My.Resources.Logo
+        ygr.DrawImage(Logo, xpos, yPos, 204, 48)
+        Logo.Dispose()
         System.Diagnostics.Debug.WriteLine(xpos)
         System.Diagnostics.Debug.WriteLine(e.PageBounds.Top)
         'タイトルを印刷
@@ -338,6 +339,7 @@ Partial Public Class MainForm
         xpos = e.MarginBounds.Left
         ypos = e.MarginBounds.Top + (PrintFont.GetHeight(ygr) * 16)
         PrintGraph(e, j, PrintFont, Width, xpos, ypos)
+        PrintFont.Dispose()
     End Sub
     '印刷ヘッダー部を印字。値は左側のみ
     Private Sub PrintHeadA(ByVal e As System.Drawing.Printing.PrintPageEventArgs, ByVal xpos As Integer, ByVal PFont As Font)
@@ -403,13 +405,12 @@ Partial Public Class MainForm
         ygr.DrawString(DFileTxtBox(index).Text, PFont, Brushes.Black, CType(xpos, Single), CType(ypos, Single))
         '測定日
         ypos = e.MarginBounds.Top + (PFont.GetHeight(ygr) * 3)
-        ' Date is filled before Time, so the buffer's unused upper 16 characters are still unset
-        ' for both.
+        ' Date and Time take the first 16 characters of the buffer.
         i = 0
         For i = 0 To 15
             StrData(i) = ChrW(DateStr(index)(i))
         Next
-        StrData2 = New String(StrData)
+        StrData2 = New String(StrData, 0, 16)
         ygr.DrawString(StrData2, PFont, Brushes.Black, CType(xpos, Single), CType(ypos, Single))
         '測定時間
         ypos = e.MarginBounds.Top + (PFont.GetHeight(ygr) * 4)
@@ -417,7 +418,7 @@ Partial Public Class MainForm
         For i = 0 To 15
             StrData(i) = ChrW(TimeStr(index)(i))
         Next
-        StrData2 = New String(StrData)
+        StrData2 = New String(StrData, 0, 16)
         ygr.DrawString(StrData2, PFont, Brushes.Black, CType(xpos, Single), CType(ypos, Single))
         'オペレータ名
         ypos = e.MarginBounds.Top + (PFont.GetHeight(ygr) * 5)
@@ -486,12 +487,13 @@ Partial Public Class MainForm
         Dim ValueL(5) As Double
         '  CursorPos位置のサンプルポイントを見つける
         i = (CursorPos / YSpeed(index)) * SampSpeed(SampleSpeed(index) - 1)
-        ' When the cursor maps past the last sample, nothing is drawn and the Y and Z rows stay
-        ' blank for this run.
-        If i < NumPoints(index) Then
+        ' When the cursor maps before the first or past the last sample, nothing is drawn and the
+        ' Y and Z rows stay blank for this run.
+        If 0 <= i And i < NumPoints(index) Then
             '  CursorPos位置のデータを主表示とする
             ValueL(5) = i * YSpeed(index) / SampSpeed(SampleSpeed(index) - 1)
-            If Not (CursorPos = ValueL(5)) Then
+            ' At the first and the last sample the sample's own values are printed.
+            If Not (CursorPos = ValueL(5)) And 0 < i And i + 1 < NumPoints(index) Then
                 If CursorPos < ValueL(5) Then
                     ValueL(0) = (i - 1) * YSpeed(index) / SampSpeed(SampleSpeed(index) - 1)
                     ValueL(1) = ValueL(5)

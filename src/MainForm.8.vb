@@ -810,38 +810,42 @@ Partial Public Class MainForm
         Dim i As Short
         Dim flag As Boolean
 
-        ' An empty box sets its limit to 0. Text that is not a number makes the conversion throw.
-        ' The current culture decides the decimal separator.
-        flag = XDspMaxTxtBox.TextLength <> 0
+        ' An empty box sets its limit to 0, and so does a box that holds no number, which is
+        ' emptied. The current culture decides the decimal separator.
+        flag = IsNumeric(XDspMaxTxtBox.Text)
         If flag Then
             X_Max_val = CType(XDspMaxTxtBox.Text, Double)
             XDspMaxTxtBox.Text = X_Max_val.ToString("#0.000")
         Else
             X_Max_val = 0
+            XDspMaxTxtBox.Text = ""
         End If
 
-        flag = XDspMinTxtBox.TextLength <> 0
+        flag = IsNumeric(XDspMinTxtBox.Text)
         If flag Then
             X_Min_val = CType(XDspMinTxtBox.Text, Double)
             XDspMinTxtBox.Text = X_Min_val.ToString("#0.000")
         Else
             X_Min_val = 0
+            XDspMinTxtBox.Text = ""
         End If
 
-        flag = YDspMaxTxtBox.TextLength <> 0
+        flag = IsNumeric(YDspMaxTxtBox.Text)
         If flag Then
             Y_Max_val = CType(YDspMaxTxtBox.Text, Double)
             YDspMaxTxtBox.Text = Y_Max_val.ToString("#0.000")
         Else
             Y_Max_val = 0
+            YDspMaxTxtBox.Text = ""
         End If
 
-        flag = YDspMinTxtBox.TextLength <> 0
+        flag = IsNumeric(YDspMinTxtBox.Text)
         If flag Then
             Y_Min_val = CType(YDspMinTxtBox.Text, Double)
             YDspMinTxtBox.Text = Y_Min_val.ToString("#0.000")
         Else
             Y_Min_val = 0
+            YDspMinTxtBox.Text = ""
         End If
 
         ' The sample indices are cleared because a new range makes them stale.
@@ -879,11 +883,15 @@ Partial Public Class MainForm
             End If
             ScatterGraph1.Cursors(CursorNo).XPosition = CursorPos
         Else
-            ' Otherwise the loop counts down, so the lowest checked run wins. When none is
-            ' checked, CursorNo stays as it was.
+            ' Otherwise the loop counts down, so the lowest checked run wins, and a visible cursor
+            ' moves with it. When none is checked, CursorNo stays as it was.
             For i = 4 To 0 Step -1
                 flag = DFileChkBox(i).Checked
                 If flag Then
+                    If ScatterGraph1.Cursors(CursorNo).Visible Then
+                        ScatterGraph1.Cursors(CursorNo).Visible = False
+                        ScatterGraph1.Cursors(i).Visible = True
+                    End If
                     CursorNo = i
                 End If
             Next i
