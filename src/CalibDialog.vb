@@ -45,6 +45,9 @@ Public Class CalibDialog
         If (PublicModule.CmdMap = Cmd.Clb) Then
             If (SerialW = True) Then
                 ret = UsbModule.ParamWrite(55, 1)
+                If (ret <> 0) Then
+                    MainForm.ResultBox.Text = "センサのシリアル番号 保存エラー"
+                End If
             End If
             ret = UsbModule.ParamWrite(PublicModule.CalibModeSet, 0)
             If (ret <> 0) Then
@@ -576,10 +579,11 @@ Public Class CalibDialog
 
     Private Sub SenNumUpDn_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SenNumUpDn.ValueChanged
         Dim ret As Integer
+        Dim prevSenNum As Integer = PublicModule.SenNum
 
         tmpSenNum = SenNumUpDn.Value
         ' The device is written only when the number changes. On a failed write the message goes
-        ' to MainForm, because this dialog closes.
+        ' to MainForm, because this dialog closes, and the device's sensor number stays.
         If (PublicModule.SenNum <> tmpSenNum) Then
             PublicModule.SenNum = tmpSenNum
             If (PublicModule.CmdMap = Cmd.Inf) Then
@@ -590,6 +594,7 @@ Public Class CalibDialog
 
             If (ret <> 0) Then
                 MainForm.ResultBox.Text = "センサー設定エラー"
+                tmpSenNum = prevSenNum
                 Me.Close()
             End If
         End If
@@ -613,10 +618,17 @@ Public Class CalibDialog
 
         If (e.KeyCode = Keys.F1) Then
             ' StreamWriter with a path creates or overwrites the file on every F1 press. If the
-            ' path cannot be opened, the exception leaves this handler before the timer is
-            ' stopped. Layout: a start time line, one "Y,Z" line per sample, then an end time
-            ' line.
-            Using DataSave As New System.IO.StreamWriter("e:\data.csv")
+            ' path cannot be opened, or the file is still open from an F1 press whose sampling
+            ' runs, the error is shown and the timer keeps running. Layout: a start time line, one
+            ' "Y,Z" line per sample, then an end time line.
+            Dim DataSave As System.IO.StreamWriter
+            Try
+                DataSave = New System.IO.StreamWriter("e:\data.csv")
+            Catch ex As System.IO.IOException
+                TextBox1.Text = "e:\data.csv 書き込みエラー"
+                Exit Sub
+            End Try
+            Using DataSave
 
                 Application.DoEvents()
                 ' The timer is stopped so the one-second polling in CalibTimer_Tick cannot slip

@@ -2,6 +2,8 @@ Public Class CorrValInput
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         Dim var As Double
+        ' A box that holds no number is refused, and the dialog stays open.
+        If Not (IsNumeric(TrueValTxtBox.Text) And IsNumeric(MeasValTxtBox.Text)) Then Exit Sub
         var = CDbl(MeasValTxtBox.Text)
         ' A zero measured value stores nothing and returns Cancel, so no pair is listed.
         If var <> 0 Then

@@ -85,7 +85,8 @@ Public Class GridSetting
         'X軸
         '*********************************************************************************************************
 
-        XGridUpDn.Value = MainForm.XAxis1.MajorDivisions.Interval       'X軸のグリットUpDn値設定
+        ' An interval outside the spin box's range is shown as the nearest value the box takes.
+        XGridUpDn.Value = Math.Min(Math.Max(MainForm.XAxis1.MajorDivisions.Interval, CDbl(XGridUpDn.Minimum)), CDbl(XGridUpDn.Maximum))       'X軸のグリットUpDn値設定
         If XGridDisp = True Then                                        'XグリッドsisTrueなら
             XGridChkBox.Checked = True                                  'XグリットCHKをTrue
             ' Checking the grid box above already raised its CheckedChanged before the auto box
@@ -99,8 +100,10 @@ Public Class GridSetting
             End If
         Else
             XGridChkBox.Checked = False                                 'XグリットCHKをfalse
-            ' The grid box is unchecked by default, so setting it False raises no CheckedChanged;
-            ' both controls must be disabled by hand.
+            ' The auto box still shows the stored flag, for when the grid is turned on. The grid
+            ' box is unchecked by default, so setting it False raises no CheckedChanged; both
+            ' controls must be disabled by hand.
+            XGridAutoChkBox.Checked = XAutoGrid
             XGridAutoChkBox.Enabled = False                         'XAutoGridChkをfalse
             XGridUpDn.Enabled = False                                   '全て無効
         End If
@@ -109,7 +112,7 @@ Public Class GridSetting
         'Y軸
         '*********************************************************************************************************
 
-        YGridUpDn.Value = MainForm.YAxis1.MajorDivisions.Interval                      'Y軸のグリットUpDn値設定
+        YGridUpDn.Value = Math.Min(Math.Max(MainForm.YAxis1.MajorDivisions.Interval, CDbl(YGridUpDn.Minimum)), CDbl(YGridUpDn.Maximum))                      'Y軸のグリットUpDn値設定
         If YGridDisp = True Then                                       'Yグリッド表示がTrueなら
             YGridChkBox.Checked = True                                 'YグリットCHKをTrue
             If YAutoGrid = True Then                                   'AutoGrid表示がtrue
@@ -121,6 +124,7 @@ Public Class GridSetting
             End If
         Else
             YGridChkBox.Checked = False                                'YグリットCHKをfalse
+            YGridAutoChkBox.Checked = YAutoGrid
             YGridAutoChkBox.Enabled = False                              'AutoGridChkをfalse
             YGridUpDn.Enabled = False                                 '全て無効
         End If

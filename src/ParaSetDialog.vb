@@ -66,6 +66,7 @@ Public Class ParaSetDialog
         ' Hardness mode always sends sampling code 6, the 480 回/s button, even when unchanged.
         ' This also sets chgflg, so an EEPROM save follows.
         If MeasMode = 1 Then
+            SmpSpd = 6
             If CmdMap = 1 Then
                 prog = ParamWrite(51, 6)
             Else
@@ -131,6 +132,20 @@ Public Class ParaSetDialog
                 chgflg = True
             Else
                 MainForm.ResultBox.Text = "Y軸移動速度設定エラー"
+            End If
+        End If
+
+        If ZSpd <> tmpZSpd Then
+            ZSpd = tmpZSpd
+            If CmdMap = 1 Then
+                prog = ParamWrite(53, ZSpd)
+            Else
+                prog = ParamWrite(37, ZSpd)
+            End If
+            If prog = 0 Then
+                chgflg = True
+            Else
+                MainForm.ResultBox.Text = "Z軸移動速度設定エラー"
             End If
         End If
 
@@ -395,7 +410,10 @@ Public Class ParaSetDialog
 
         tmpStaLod = StaLod
         ' Start is applied before end and before the limits are tightened, so neither value hits a
-        ' limit left by the mode handler.
+        ' limit left by the mode handler. Limits left by an earlier opening are first widened to
+        ' take the stored loads.
+        StaLodUpDn.Maximum = Math.Max(MaxLod, StaLod / 100)
+        EndLodUpDn.Maximum = Math.Max(MaxLod, EndLod / 100)
         StaLodUpDn.Value = StaLod / 100
         tmpEndLod = EndLod
         EndLodUpDn.Value = EndLod / 100
@@ -483,7 +501,7 @@ Public Class ParaSetDialog
                     result = MainForm.ReadParam(17, 0, Y_AdZero)
                 End If
                 If Not result Then
-                    Debug.WriteLine("Parameter Read Error")
+                    MainForm.ResultBox.Text = "Y軸 零A/D値 読み出しエラー"
                 End If
                 If CmdMap = 1 Then
                     result = MainForm.ReadParam(33, 0, Y_AdFull)
@@ -491,7 +509,7 @@ Public Class ParaSetDialog
                     result = MainForm.ReadParam(18, 0, Y_AdFull)
                 End If
                 If Not result Then
-                    Debug.WriteLine("Parameter Read Error")
+                    MainForm.ResultBox.Text = "Y軸 フルA/D値 読み出しエラー"
                 End If
 
                 If CmdMap = 1 Then
@@ -500,7 +518,7 @@ Public Class ParaSetDialog
                     result = MainForm.ReadParam(22, 0, Z_AdZero)
                 End If
                 If Not result Then
-                    Debug.WriteLine("Parameter Read Error")
+                    MainForm.ResultBox.Text = "Z軸 零A/D値 読み出しエラー"
                 End If
                 If CmdMap = 1 Then
                     result = MainForm.ReadParam(38, 0, Z_AdFull)
@@ -508,7 +526,7 @@ Public Class ParaSetDialog
                     result = MainForm.ReadParam(23, 0, Z_AdFull)
                 End If
                 If Not result Then
-                    Debug.WriteLine("Parameter Read Error")
+                    MainForm.ResultBox.Text = "Z軸 フルA/D値 読み出しエラー"
                 End If
 
                 If CmdMap = 1 Then
@@ -520,6 +538,8 @@ Public Class ParaSetDialog
                     MainForm.ResultBox.Text = "Z軸 最大荷重値 読み出しエラー"
                 Else
                     MaxLodTxtBox.Text = MaxLod.ToString
+                    ' The end load is limited to the new sensor's full scale.
+                    EndLodUpDn.Maximum = MaxLod
                 End If
                 If CmdMap = 1 Then
                     result = MainForm.ReadParam(54, 0, YFullSc)
@@ -551,7 +571,8 @@ Public Class ParaSetDialog
     End Sub
 
     Private Sub ZSpdUpDn_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ZSpdUpDn.ValueChanged
-        tmpZSpd = ZSpdUpDn.Value
+        ' Held in hundredths, as Load reads it.
+        tmpZSpd = ZSpdUpDn.Value * 100
     End Sub
 
 End Class
