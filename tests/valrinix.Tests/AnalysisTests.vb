@@ -141,6 +141,26 @@ Public Class AnalysisTests
                    F.XDspMinTxtBox.Text = "0"
                    Ui.Invoke(F, "XDspMaxTxtBox_Leave", Nothing, EventArgs.Empty)
                    Assert.Equal(5.0, F.XAxis1.MajorDivisions.Interval, 9)
+                   ' a box without a number is emptied, as on leaving it, and counts as empty
+                   F.XDspMaxTxtBox.Text = "abc"
+                   F.RedrawBtn.PerformClick()
+                   Assert.Equal("", F.XDspMaxTxtBox.Text)
+                   F.YDspMinTxtBox.Text = "x"
+                   Ui.Invoke(F, "YDspMinTxtBox_Leave", Nothing, EventArgs.Empty)
+                   Assert.Equal("", F.YDspMinTxtBox.Text)
+                   Assert.Equal(AxisMode.AutoScaleExact, F.XAxis1.Mode)
+                   ' a minimum below 0 draws from the first sample, and the cursor left of it shows
+                   ' no values
+                   F.XDspMaxTxtBox.Text = "1"
+                   F.XDspMinTxtBox.Text = "-0.5"
+                   F.RedrawBtn.PerformClick()
+                   Assert.Equal(-0.5, F.XAxis1.Range.Minimum, 9)
+                   Assert.Equal(0, PublicModule.StaDp(0))
+                   F.CursorBtn.PerformClick()
+                   Mouse("OnMouseDown", F.ScatterGraph1, 0.1, 0.5)
+                   Assert.Equal("-0.350", F.XValTxtBox.Text)
+                   Assert.Equal("", F.YValTxtBox.Text)
+                   CursorOff()
 
                    ' stress alone stays below 1 kgf and is shown in gf, over the automatic range
                    ' too, which leaves out the larger record of the unchecked slot 2; load alone is
@@ -232,7 +252,8 @@ Public Class AnalysisTests
                    Assert.True(points >= 1 AndAlso points < 30 AndAlso Math.Abs(points - Math.Round(points)) < 0.001, F.XValTxtBox.Text)
                    F.MovRdoBtn1.Checked = True
 
-                   ' back to 1 mm; the tab of a shown slot takes the cursor over
+                   ' back to 1 mm; the tab of a shown slot takes the cursor over, and the tab of a
+                   ' slot not shown gives it to the first shown slot
                    Mouse("OnMouseUp", F.ScatterGraph1, 0.5, 0.5)
                    F.DFileChkBox2.Checked = True
                    F.TabControl1.SelectedIndex = 1
@@ -240,6 +261,11 @@ Public Class AnalysisTests
                    Assert.True(F.ScatterGraph1.Cursors(1).Visible)
                    Assert.Equal(1S, PublicModule.CursorNo)
                    Assert.Equal(60, PublicModule.CursorPosX(1))
+                   F.TabControl1.SelectedIndex = 2
+                   Assert.True(F.ScatterGraph1.Cursors(0).Visible)
+                   Assert.False(F.ScatterGraph1.Cursors(1).Visible)
+                   Assert.Equal(0S, PublicModule.CursorNo)
+                   F.TabControl1.SelectedIndex = 1
 
                    ' replacing slot 2 offers to save the cursor into its file
                    Ui.OnOpen(Of SaveCursorPosDlg)(Sub(d) d.OK_Button.PerformClick())
@@ -278,6 +304,7 @@ Public Class AnalysisTests
     Public Sub GridSettingSetsTheGridAndItsSpacing()
         Dim file As String = FilePath("grid.dranebex")
         Write1000(file, 60, 1)
+        Write1000(FilePath("flat.dranebex"), 60, 0)
         Ui.Run(Sub()
                    Open(0, file)
                    ' The Y grid shown as at the start, over stress alone: below 1 kgf it is shown in
@@ -315,6 +342,27 @@ Public Class AnalysisTests
                    F.GridBtn.PerformClick()
                    Assert.False(F.XAxis1.MajorDivisions.GridVisible)
                    Assert.False(F.YAxis1.MajorDivisions.GridVisible)
+
+                   ' an automatic spacing below the spin box's 0.01 opens as 0.01
+                   Dim shown As Decimal
+                   F.XDspMaxTxtBox.Text = "0.505"
+                   F.XDspMinTxtBox.Text = "0.5"
+                   PublicModule.XGridDisp = True
+                   F.RedrawBtn.PerformClick()
+                   Ui.OnOpen(Of GridSetting)(Sub(d)
+                                                 shown = d.XGridUpDn.Value
+                                                 d.Cancel_Button.PerformClick()
+                                             End Sub)
+                   F.GridBtn.PerformClick()
+                   Assert.Equal(0.01D, shown)
+                   PublicModule.XGridDisp = False
+                   ' a flat record leaves the automatic Y spacing as it was
+                   PublicModule.YGridDisp = True
+                   ShowOnly(0)
+                   Dim interval As Double = F.YAxis1.MajorDivisions.Interval
+                   Open(1, FilePath("flat.dranebex"))
+                   ShowOnly(1)
+                   Assert.Equal(interval, F.YAxis1.MajorDivisions.Interval)
                    ShowOnly(0)
                End Sub)
     End Sub

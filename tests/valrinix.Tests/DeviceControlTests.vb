@@ -88,17 +88,23 @@ Public Class DeviceControlTests
                End Sub)
     End Sub
 
+    ''' <summary>F1 with no drive e: shows an error; with it, the six readings go into the file.</summary>
     <Fact>
     Public Sub F1AccumulatesSixReadingsIntoTheCsv()
         Dim csv As String = Path.Combine(program.Folder, "e:", "data.csv")
-        Directory.CreateDirectory(Path.GetDirectoryName(csv))
+        If Directory.Exists(Path.GetDirectoryName(csv)) Then Directory.Delete(Path.GetDirectoryName(csv), True)
+        Dim shown As String = Nothing
         Ui.Run(Sub()
                    Ui.OnOpen(Of CalibDialog)(Sub(d)
+                                                 Ui.Invoke(d, "CalibDialog_KeyDown", d, New KeyEventArgs(Keys.F1))
+                                                 shown = d.TextBox1.Text
+                                                 Directory.CreateDirectory(Path.GetDirectoryName(csv))
                                                  Ui.Invoke(d, "CalibDialog_KeyDown", d, New KeyEventArgs(Keys.F1))
                                                  d.OK_Button.PerformClick()
                                              End Sub)
                    program.Form.SensorCorrectToolStripMenuItem.PerformClick()
                End Sub)
+        Assert.Equal("e:\data.csv 書き込みエラー", shown)
         Dim lines As String() = File.ReadAllLines(csv)
         Assert.Equal(8, lines.Length)
         For Each line As String In lines.Skip(1).Take(6)
@@ -106,6 +112,23 @@ Public Class DeviceControlTests
             Assert.InRange(CInt(yz(0)), PublicModule.Y_AdZero - 10, PublicModule.Y_AdZero + 10)
             Assert.InRange(CInt(yz(1)), PublicModule.Z_AdZero - 10, PublicModule.Z_AdZero + 10)
         Next
+    End Sub
+
+    ''' <summary>The cable pulled while the spring constant is measured: the polling stops with its error.</summary>
+    <Fact>
+    Public Sub SpringConstantPollingStopsAtAFailedStatusRead()
+        Ui.Run(Sub()
+                   Ui.OnOpen(Of ElCoffDialog)(Sub(d) d.OK_Button.PerformClick())
+                   Ui.After(1500, Sub() File.WriteAllText(program.Unplugged, ""))
+                   Try
+                       program.Form.ElCoffToolStripMenuItem.PerformClick()
+                   Finally
+                       File.Delete(program.Unplugged)
+                   End Try
+                   Assert.Equal("ばね定数測定問合せエラー", program.Form.ResultBox.Text)
+                   program.Form.DevConnectToolStripMenuItem.PerformClick()
+                   Assert.Equal("", program.Form.ResultBox.Text)
+               End Sub)
     End Sub
 
     <Fact>
@@ -194,6 +217,30 @@ Public Class DeviceControlTests
                    Assert.Equal(slope, Read(CMD_ID_V2.HR_CORR1))
                    Assert.Equal(offset, Read(CMD_ID_V2.HR_CORR2))
                    program.RestartDevice()
+               End Sub)
+    End Sub
+
+    ''' <summary>追加 with a value box that holds no number: OK refuses it and nothing is listed.</summary>
+    <Fact>
+    Public Sub PairInputRefusesABoxWithoutANumber()
+        Ui.Run(Sub()
+                   Dim stayed As Boolean
+                   Dim count As Integer = -1
+                   Ui.OnOpen(Of HrCorrVal)(Sub(d)
+                                               Ui.OnOpen(Of CorrValInput)(Sub(c)
+                                                                              c.TrueValTxtBox.Text = "50"
+                                                                              c.OK_Button.PerformClick()
+                                                                              stayed = c.Visible
+                                                                              c.Cancel_Button.PerformClick()
+                                                                          End Sub)
+                                               Dim before As Integer = d.HrValLstBox.Items.Count
+                                               d.AddButton.PerformClick()
+                                               count = d.HrValLstBox.Items.Count - before
+                                               d.Cancel_Button.PerformClick()
+                                           End Sub)
+                   program.Form.HRCorrValInputToolStripMenuItem.PerformClick()
+                   Assert.True(stayed)
+                   Assert.Equal(0, count)
                End Sub)
     End Sub
 

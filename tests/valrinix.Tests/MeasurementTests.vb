@@ -58,6 +58,75 @@ Public Class MeasurementTests
                End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Hardness mode: the Z speed is written, and the rate 6 it sends is what the dialog shows when
+    ''' it goes back to normal, so a rate chosen there reaches the device.
+    ''' </summary>
+    <Fact>
+    Public Sub HardnessSettingsWriteTheZSpeedAndKeepTheRateInStep()
+        Ui.Run(Sub()
+                   Configure(0, 2, 100, 3, 0, 1000)
+                   Ui.OnOpen(Of ParaSetDialog)(Sub(d)
+                                                   d.HRRedioBtn.Checked = True
+                                                   d.ZSpdUpDn.Value = 0.3D
+                                                   d.OK_Button.PerformClick()
+                                               End Sub)
+                   program.Form.ParaSetToolStripMenuItem.PerformClick()
+                   Ui.OnOpen(Of ParaSetDialog)(Sub(d)
+                                                   d.NormalRedioBtn.Checked = True
+                                                   d.SmpSpd3RdoBtn.Checked = True
+                                                   d.OK_Button.PerformClick()
+                                               End Sub)
+                   program.Form.ParaSetToolStripMenuItem.PerformClick()
+                   Dim zspeed, rate As Integer
+                   program.Form.ReadParam(CMD_ID_V2.Z_AXIS_SPD, 0, zspeed)
+                   program.Form.ReadParam(CMD_ID_V2.SAMP_SPEED, 0, rate)
+                   Assert.Equal(30, zspeed)
+                   Assert.Equal(3, rate)
+                   Configure(0, 2, 100, 3, 0, 1000)
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' A sensor with a smaller full scale limits the end load at once; cancelled, the dialog opens
+    ''' again within that limit, and so it does after an end load below the start was cancelled.
+    ''' </summary>
+    <Fact>
+    Public Sub SensorFullScaleLimitsTheEndLoadAndTheDialogOpensAgainAfterCancel()
+        Ui.Run(Sub()
+                   Configure(0, 2, 100, 3, 300, 1000)
+                   Dim fullScale As Integer = PublicModule.MaxLod
+                   Dim limit, shown As Decimal
+                   ' start and end lowered to 1 and 2 kgf, and cancelled
+                   Ui.OnOpen(Of ParaSetDialog)(Sub(d)
+                                                   d.StaLodUpDn.Value = 1
+                                                   d.EndLodUpDn.Value = 2
+                                                   d.Cancel_Button.PerformClick()
+                                               End Sub)
+                   program.Form.ParaSetToolStripMenuItem.PerformClick()
+                   Ui.OnOpen(Of ParaSetDialog)(Sub(d)
+                                                   shown = d.StaLodUpDn.Value
+                                                   ' the next sensor's full scale is 5 kgf
+                                                   ParamWrite(CMD_ID_V2.Z_FULL_SCALE, 5)
+                                                   d.SensorUpDn.Value = 2
+                                                   limit = d.EndLodUpDn.Maximum
+                                                   d.Cancel_Button.PerformClick()
+                                               End Sub)
+                   program.Form.ParaSetToolStripMenuItem.PerformClick()
+                   Assert.Equal(3D, shown)
+                   Assert.Equal(5D, limit)
+                   Ui.OnOpen(Of ParaSetDialog)(Sub(d)
+                                                   shown = d.EndLodUpDn.Value
+                                                   d.Cancel_Button.PerformClick()
+                                               End Sub)
+                   program.Form.ParaSetToolStripMenuItem.PerformClick()
+                   Assert.Equal(5D, shown)
+                   Assert.Equal(0, ParamWrite(CMD_ID_V2.CUR_SENSOR, 1))
+                   Assert.Equal(0, ParamWrite(CMD_ID_V2.Z_FULL_SCALE, fullScale))
+                   Configure(0, 2, 100, 3, 0, 1000)
+               End Sub)
+    End Sub
+
     <Fact>
     Public Sub RunWritesAFileThatOpensAgainWithTheSameValues()
         Dim file As String = Path.Combine(program.Folder, "run1.dranebex")
@@ -109,6 +178,68 @@ Public Class MeasurementTests
                    Assert.InRange(loads.Max() - loads.Min(), 0, 10)
                    Dim blocks As Integer = (points + 63) \ 64
                    Assert.Equal(256 + 3 * blocks * 128, New FileInfo(file).Length)
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' 測定中止 with the cable pulled: the stop is not sent for good, the run ends with what came
+    ''' before, and 装置接続 connects again once it is plugged in.
+    ''' </summary>
+    <Fact>
+    Public Sub StopWithTheDeviceUnpluggedStillEndsTheRun()
+        Dim file As String = Path.Combine(program.Folder, "unplugged.dranebex")
+        Ui.Run(Sub()
+                   Dim f As MainForm = program.Form
+                   Configure(2, 10, 100, 3, 300, 1000)
+                   Ui.After(1500, Sub()
+                                      IO.File.WriteAllText(program.Unplugged, "")
+                                      f.StopBtn.PerformClick()
+                                  End Sub)
+                   Try
+                       Measure(file)
+                   Finally
+                       IO.File.Delete(program.Unplugged)
+                   End Try
+                   Assert.False(f.StopBtn.Enabled)
+                   Assert.Equal("Z軸荷重センサ出力 読み出しエラー", f.ResultBox.Text)
+                   Assert.InRange(PublicModule.NumPoints(0), 1, 599)
+                   Assert.True(IO.File.Exists(file))
+                   While UsbComm.ReceiveData() IsNot Nothing
+                   End While
+                   f.DevConnectToolStripMenuItem.PerformClick()
+                   Assert.Equal("", f.ResultBox.Text)
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' A run over a driver that hands a packet over in pieces of 20 bytes, down to a few bytes at
+    ''' its end: every sample arrives whole.
+    ''' </summary>
+    <Fact>
+    Public Sub RunOverReadsOfPartPacketsKeepsEverySample()
+        Dim file As String = Path.Combine(program.Folder, "pieces.dranebex")
+        Ui.Run(Sub()
+                   Dim shown As String
+                   Environment.SetEnvironmentVariable("CSRUSB_CHUNK", "20")
+                   Try
+                       program.RestartDevice()
+                       ' 1 mm at 1 mm/s and 60 samples/s, 1 kgf up to 5 kgf: 60 points
+                       Configure(0, 1, 100, 3, 100, 500)
+                       Measure(file)
+                       shown = program.Form.ResultBox.Text
+                   Finally
+                       Environment.SetEnvironmentVariable("CSRUSB_CHUNK", Nothing)
+                       program.RestartDevice()
+                   End Try
+                   Assert.Equal("測定距離終了", shown)
+                   Assert.Equal(60, PublicModule.NumPoints(0))
+                   ' the load rises in even steps
+                   Dim loads As Short() = PublicModule.z(0).Take(60).ToArray()
+                   Dim mean As Double = (CInt(loads(59)) - loads(0)) / 59
+                   Assert.True(mean > 20)
+                   For i As Integer = 1 To 59
+                       Assert.InRange(loads(i) - loads(i - 1), mean - 15, mean + 15)
+                   Next
                End Sub)
     End Sub
 

@@ -40,6 +40,10 @@ Public Class StartTests
                        Assert.Equal(7, PublicModule.YDist)
                        Assert.Equal(maxlod, PublicModule.MaxLod)
                        Assert.Equal(serial, Ui.Field(started, "Serial").GetValue(started))
+                       ' the system ID has the parameter ID 0
+                       Dim system As Integer
+                       Assert.Equal(0, ParamRead(CMD_ID.SYSTEM, system))
+                       Assert.Equal(system, Ui.Field(started, "DevType").GetValue(started))
                    Finally
                        started.Hide()
                        ParamWrite(CMD_ID_V2.TEST_DIST, 2)
@@ -68,5 +72,45 @@ Public Class StartTests
                    Assert.NotEqual(serial, version)
                    Assert.Equal(serial, value)
                End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' The cable pulled: a read fails at once instead of being sent again for good; plugged in
+    ''' again, 装置接続 reads the parameters again, through the same receive thread.
+    ''' </summary>
+    <Fact>
+    Public Sub UnpluggedReadFailsAndConnectReadsAgainOncePluggedIn()
+        Ui.Run(Sub()
+                   Dim f As MainForm = program.Form
+                   Dim serial As Integer
+                   File.WriteAllText(program.Unplugged, "")
+                   Try
+                       Assert.False(f.ReadParam(CMD_ID.SERIAL, 0, serial))
+                       Assert.Equal("コマンド 書き込みエラー", f.ResultBox.Text)
+                   Finally
+                       File.Delete(program.Unplugged)
+                   End Try
+                   f.DevConnectToolStripMenuItem.PerformClick()
+                   Assert.Equal("", f.ResultBox.Text)
+                   Assert.True(f.ReadParam(CMD_ID.SERIAL, 0, serial))
+                   Assert.NotEqual(0, serial)
+               End Sub)
+    End Sub
+
+    ''' <summary>One read that brings two whole packets queues both at once.</summary>
+    <Fact>
+    Public Sub AReadOfTwoPacketsQueuesBoth()
+        Dim usb As New UsbCommunicate()
+        Dim data As Byte() = {0, 12, 0, 8, 0, 0, 0, 1, 0, 0, 0, 1, 0, 12, 0, 8, 0, 0, 0, 1, 0, 0, 0, 2}
+        Ui.Invoke(usb, "DataBufferingMeas", data, data.Length)
+        Assert.Equal(1, usb.ReceiveData()(11))
+        Assert.Equal(2, usb.ReceiveData()(11))
+        Dim replies As Byte() = {5, 2, 0, 0, 1, 5, 2, 0, 0, 2}
+        Ui.Invoke(usb, "DataBuffering", replies, replies.Length)
+        Dim code As Integer
+        Assert.True(usb.ReceiveCommandReply(code))
+        Assert.Equal(1, code)
+        Assert.True(usb.ReceiveCommandReply(code))
+        Assert.Equal(2, code)
     End Sub
 End Class
