@@ -335,7 +335,7 @@ Public Class MeasurementTests
                    PublicModule.DataPoint = 3
                    PublicModule.dnOld = 0
                    PublicModule.dnum = 3
-                   DrawnigModule.drawData()
+                   DrawingModule.drawData()
                    For i As Integer = 0 To 2
                        Assert.Equal(counts(i) / (PublicModule.Y_AdFull - PublicModule.Y_AdZero) * PublicModule.YFullSc, PublicModule.dy1(i), 9)
                    Next

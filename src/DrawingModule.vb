@@ -1,8 +1,8 @@
-Module DrawnigModule
+Module DrawingModule
 
     Public Sub drawFrame()
         Dim nx1, nx2 As Double
-        If MeasMode = 2 Then
+        If MeasMode = CONST_MODE Then
             ' Vertical range is StaLod ±5%, divided by 100; StaLod 1000 gives 9.5 to 10.5.
             nx1 = (StaLod * 0.95 / 100)
             nx2 = (StaLod * 1.05 / 100)
