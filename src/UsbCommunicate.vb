@@ -212,19 +212,16 @@ Public Class UsbCommunicate
         bytData(2) = CByte(sendInfo.ID And &HFF)
         bytData(3) = sendInfo.Operation
 
-        Dim id(1) As Byte
-        id = ToShortPack(sendInfo.ID)
+        Dim id As Byte() = ToShortPack(sendInfo.ID)
         Array.Copy(id, 0, bytData, 4, 2)
 
-        Dim subAddress(1) As Byte
-        subAddress = ToShortPack(sendInfo.SubAddress)
+        Dim subAddress As Byte() = ToShortPack(sendInfo.SubAddress)
         Array.Copy(subAddress, 0, bytData, 6, 2)
 
         'ID / Operation / SubAddress Set
         If sendInfo.Operation = Operation.Write Then
             bytData(0) = PacketSize.WriteCommand
-            Dim param(3) As Byte
-            param = IntegerToBytePack(sendInfo.Param)
+            Dim param As Byte() = IntegerToBytePack(sendInfo.Param)
             Array.Copy(param, 0, bytData, 8, 4)
             Return PacketSize.WriteCommand
         Else
@@ -234,7 +231,7 @@ Public Class UsbCommunicate
     End Function
 #End Region
 
-#Region " PC00: GC Command - List "
+#Region " Send Write Command "
     ''' <summary>
     ''' Unlike SendReadCommand, a successful write leaves the command state Idle, so Collision here
     ''' only arises while a read is awaiting its reply.
@@ -278,7 +275,7 @@ Public Class UsbCommunicate
     End Function
 #End Region
 
-#Region " PC01 GC Command - List "
+#Region " Send Read Command "
     Public Function SendReadCommand(ByVal ID As Integer, ByVal subAddress As Integer) As Integer
         '戻り : 0→Normal
         '     : 1→Collision
@@ -320,7 +317,7 @@ Public Class UsbCommunicate
     End Function
 #End Region
 
-#Region " Usb Receive Tread Control "
+#Region " Usb Receive Thread Control "
     Private Sub StartThreadUsbReceive()
         ' A background thread does not keep the process alive on exit.
         receiveThread = New System.Threading.Thread(New System.Threading.ThreadStart(AddressOf tUsbReceive))
@@ -462,8 +459,6 @@ Public Class UsbCommunicate
 
         Dim duplexPLen As Integer 'パケットの規定長さ
 
-        Dim dataHead(10) As Byte
-
         ' バッファに受信データをコピーしてインデックスを進める
 
 
@@ -482,17 +477,6 @@ Public Class UsbCommunicate
         duplexPLen = recvBuffering(0) * &H100 + recvBuffering(1)
 
         recvIndex = recvIndex + length
-
-
-        dataHead(0) = recvBuffering(0)
-        dataHead(1) = recvBuffering(1)
-        dataHead(2) = recvBuffering(2)
-        dataHead(3) = recvBuffering(3)
-        dataHead(4) = recvBuffering(4)
-        dataHead(5) = recvBuffering(5)
-
-        dataHead(6) = recvBuffering(6)
-        dataHead(7) = recvBuffering(7)
 
         ' バッファ内のデータ状況と照らし合わせてパケットを切り分ける
         Select Case duplexPLen
@@ -650,13 +634,7 @@ Public Class UsbCommunicate
     ''' </summary>
     Private Sub CheckTimeout()
         'タイムアウト時間を経過したか調べ、経過していればタイムアウトエラーをThrowする
-        Dim timeLength As Integer
-        If timeoutInfo.Enable = False OrElse (DateDiff(DateInterval.Second, timeoutInfo.StartTime, Now) <= timeoutInfo.Time) Then ' 経過秒数で判定
-            timeLength = 0
-        Else
-            timeLength = 1
-        End If
-        If timeLength Then
+        If timeoutInfo.Enable AndAlso DateDiff(DateInterval.Second, timeoutInfo.StartTime, Now) > timeoutInfo.Time Then ' 経過秒数で判定
             ' When bootTimeout is set, the first expiry only clears it, and the next expired check
             ' throws.
             If bootTimeout Then
@@ -691,7 +669,7 @@ Public Class UsbCommunicate
 #Region " get Reply Code only : _H write command "
     ' Get Answer to Write Command
     Public Overloads Function ReceiveCommandReply(ByRef receiveCode As Integer) As Boolean
-        Static data(1024) As Byte
+        Dim data() As Byte
         Dim code() As Byte
 
         If syncdAnswerQ.Count > 0 Then
@@ -714,10 +692,10 @@ Public Class UsbCommunicate
     End Function
 #End Region
 
-#Region " P00 - B0"
+#Region " get Reply code and data : read command "
     ' Get Answer to Read Command
     Public Overloads Function ReceiveCommandReply(ByRef receiveCode As Integer, ByRef receiveParam As Integer) As Boolean
-        Static data(1024) As Byte
+        Dim data() As Byte
         Dim param() As Byte
         Dim code() As Byte
 
@@ -749,7 +727,7 @@ Public Class UsbCommunicate
 
 #Region " get Reply code and data with Tag"
     Public Overloads Function ReceiveCommandReply(ByRef receiveCode As Integer, ByRef receiveParam As Integer, ByRef tag As Integer) As Boolean
-        Static data(1024) As Byte
+        Dim data() As Byte
         Dim param() As Byte
         Dim code() As Byte
 
@@ -767,8 +745,6 @@ Public Class UsbCommunicate
 
                 receiveCode = FromShortPack(code)
                 receiveParam = BytePackToInteger(param)
-
-                tag = data(2)
 
                 Return True
             Else
@@ -826,21 +802,21 @@ Public Class UsbCommunicate
     ''' </summary>
     Private Function IntegerToBytePack(ByVal orgData As Integer) As Byte()
         '符号付整数をパック
-        Dim retByre(3) As Byte
+        Dim retByte(3) As Byte
         If (orgData And &H80000000) Then
             orgData = orgData And &H7FFFFFFF
-            retByre(0) = &H80
-            retByre(0) = retByre(0) + ((orgData And &HFF000000) \ &H1000000)
-            retByre(1) = (orgData And &HFF0000) \ &H10000
-            retByre(2) = (orgData And &HFF00) \ &H100
-            retByre(3) = orgData And &HFF
+            retByte(0) = &H80
+            retByte(0) = retByte(0) + ((orgData And &HFF000000) \ &H1000000)
+            retByte(1) = (orgData And &HFF0000) \ &H10000
+            retByte(2) = (orgData And &HFF00) \ &H100
+            retByte(3) = orgData And &HFF
         Else
-            retByre(0) = (orgData And &HFF000000) \ &H1000000
-            retByre(1) = (orgData And &HFF0000) \ &H10000
-            retByre(2) = (orgData And &HFF00) \ &H100
-            retByre(3) = orgData And &HFF
+            retByte(0) = (orgData And &HFF000000) \ &H1000000
+            retByte(1) = (orgData And &HFF0000) \ &H10000
+            retByte(2) = (orgData And &HFF00) \ &H100
+            retByte(3) = orgData And &HFF
         End If
-        Return retByre
+        Return retByte
     End Function
 
     ''' <summary>
@@ -859,10 +835,10 @@ Public Class UsbCommunicate
     ''' Keeps only the low 16 bits, so 0x12345 gives 23 45.
     ''' </summary>
     Private Function ToShortPack(ByVal orgData As Integer) As Byte()
-        Dim retByre(1) As Byte
-        retByre(0) = (orgData And &HFF00) \ &H100
-        retByre(1) = orgData And &HFF
-        Return retByre
+        Dim retByte(1) As Byte
+        retByte(0) = (orgData And &HFF00) \ &H100
+        retByte(1) = orgData And &HFF
+        Return retByte
     End Function
 
 #End Region
@@ -891,7 +867,7 @@ Public Class UsbCommunicate
 #End Region
 End Class
 
-#Region " Namespace for Struct of Status "
+#Region " Status Classes "
 ''' <summary>
 ''' Timeout
 ''' </summary>
@@ -947,7 +923,7 @@ Public Class UsbDriverInfo
     End Enum
 
     Private myStatus As Integer = DriverState.NoInitial
-    Private burstReceive As Boolean = False
+    Private myIdleSleep As Boolean = False
 
     ''' <summary>
     ''' Holds DriverState values as Integer.
@@ -963,10 +939,10 @@ Public Class UsbDriverInfo
 
     Public Property IdleSleep() As Boolean
         Get
-            Return burstReceive
+            Return myIdleSleep
         End Get
         Set(ByVal Value As Boolean)
-            burstReceive = Value
+            myIdleSleep = Value
         End Set
     End Property
 

@@ -37,9 +37,9 @@ Public Module UsbModule
 #End Region
 
     ''' <summary>
-    ''' Makes up to three attempts and returns one of: the device reply code on success, 240 on
-    ''' timeout, 241 on a short send, or 254 when all three attempts hit Collision. Collision
-    ''' retries follow immediately with no wait. While waiting, the reply queue is polled without
+    ''' Makes up to three attempts and returns one of: the device reply code on success,
+    ''' ERR_TIMEOUT on timeout, ERR_USB on a short send, or ERR_COLLISION when all three attempts
+    ''' hit Collision. Collision retries follow immediately with no wait. While waiting, the reply queue is polled without
     ''' sleeping until a reply arrives or the timeout exception is thrown.
     ''' </summary>
     Private Function TargetParamWrite(ByVal ID As Integer, ByVal subAddress As Integer, ByVal value As Integer) As Integer
@@ -61,14 +61,14 @@ Public Module UsbModule
                             End If
                         Catch exp As UsbCommandTimeoutException
                             Debug.WriteLine("USB WRITE : タイムアウト [UsbModule::TargetParamWrite]")
-                            param = 240 ' Timeout
+                            param = CMD_ERR.ERR_TIMEOUT
                             Exit For
                         End Try
                     Loop
                 Case UsbCommandInfo.CommandError.Collision ' Collision
-                    param = 254 ' Collision
+                    param = CMD_ERR.ERR_COLLISION
                 Case UsbCommandInfo.CommandError.SizeMismatch ' SizeMismatch
-                    param = 241 ' SizeMismatch
+                    param = CMD_ERR.ERR_USB
                     Exit For
             End Select
         Next i
@@ -80,7 +80,7 @@ Public Module UsbModule
 
         'ReceiveReply
 
-        Return (CInt(param))
+        Return param
 
     End Function
 
@@ -105,15 +105,15 @@ Public Module UsbModule
                                 Exit For
                             End If
                         Catch exp As UsbCommandTimeoutException
-                            Debug.WriteLine("USB READ : タイムアウト  [UsbModule::TargetParamWrite]")
-                            param = 240 ' Timeout
+                            Debug.WriteLine("USB READ : タイムアウト  [UsbModule::TargetParamRead]")
+                            param = CMD_ERR.ERR_TIMEOUT
                             Exit For
                         End Try
                     Loop
                 Case UsbCommandInfo.CommandError.Collision ' Collision
-                    param = 254 ' Collision
+                    param = CMD_ERR.ERR_COLLISION
                 Case UsbCommandInfo.CommandError.SizeMismatch ' SizeMismatch
-                    param = 241 ' SizeMismatch
+                    param = CMD_ERR.ERR_USB
                     Exit For
             End Select
         Next i
@@ -125,7 +125,7 @@ Public Module UsbModule
 
         'ReceiveReply
 
-        Return (CInt(param))
+        Return param
 
     End Function
 
