@@ -218,9 +218,6 @@ Module Command
         NULL58 = 58
         NULL59 = 59
     End Enum
-    ''' <summary>
-    ''' Offsets also start at 0 here, with Param01 = 5 up to Param04 = 8.
-    ''' </summary>
     Public Enum CommandAnsPacket As Integer
         Size
         Type
@@ -233,8 +230,7 @@ Module Command
         Param04
     End Enum
     ''' <summary>
-    ''' Members have no explicit values, so each one is its byte offset, from Size = 0 up to Param04
-    ''' = 11. Inserting or reordering a member moves every later field.
+    ''' Each member is its byte offset in the packet.
     ''' </summary>
     Public Enum CommandPacket As Integer
         'packet parameter
@@ -284,15 +280,9 @@ Module Command
         NONE = 22
     End Enum
     Public Enum SENSOR_CHECK As Integer
-        ''' <summary>
-        ''' Values start at 1, so an unset Integer (0) matches neither member.
-        ''' </summary>
         FOUND = 1
         NOT_FOUND = 2
     End Enum
-    ''' <summary>
-    ''' Values are implicit: DRY = 0 and WET = 1.
-    ''' </summary>
     Public Enum TEMP_MODE As Integer
         DRY
         WET

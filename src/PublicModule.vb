@@ -3,14 +3,10 @@ Module PublicModule
     Public Y_AdZero As Integer 'ゼロ点調整(AD)
     Public Y_AdFull As Integer
     ''' <summary>
-    ''' Every array here declared with bound 4 holds five entries, indices 0 to 4, one per stored
-    ''' result. The calibration marks Y_CalibParam and Z_CalibParam are indexed by sensor number 1
-    ''' to 5.
+    ''' The arrays of bound 4 hold one entry per data slot; Y_CalibParam and Z_CalibParam are
+    ''' indexed by sensor number 1 to 5.
     ''' </summary>
     Public Y_CalibParam(5) As Integer
-    ''' <summary>
-    ''' Each slot starts as Nothing, so a curve's Short array must be assigned before it is indexed.
-    ''' </summary>
     Public y(4)() As Short
     Public Y_Factor As Integer
 
@@ -20,9 +16,6 @@ Module PublicModule
     Public z(4)() As Short
     Public Z_Factor As Integer
 
-    ''' <summary>
-    ''' Same shape as y and z; each slot is Nothing until assigned.
-    ''' </summary>
     Public ae(4)() As Short
 
     Public ZFullScale(4) As Integer
@@ -39,9 +32,6 @@ Module PublicModule
 
     Public NumPoints(4) As Integer
 
-    ''' <summary>
-    ''' These byte arrays are also Nothing per slot until filled.
-    ''' </summary>
     Public DateStr(4)() As Byte
     Public TimeStr(4)() As Byte
     Public Samples(4)() As Byte
@@ -63,32 +53,19 @@ Module PublicModule
 
     Public SampleSpeed(4) As Short
 
-    ''' <summary>
-    ''' Six speeds, each twice the one before, at indices 0 to 5; an index of 6 or more is out of
-    ''' range.
-    ''' </summary>
     Public SampSpeed() As Short = {15, 30, 60, 120, 240, 480}
     Public MeasMode As Integer
 
     Public DatMaxX(4) As Double
 
-    ''' <summary>
-    ''' Bound 16 gives 17 characters, indices 0 to 16.
-    ''' </summary>
     Public tDate(16) As Char
     Public tTime(16) As Char
     Public FileName(4) As String
 
-    ''' <summary>
-    ''' Bound 1 gives two entries, indices 0 and 1.
-    ''' </summary>
     Public HrRealVal(1) As Double
     Public HrMeasVal(1) As Double
     Public HrTmpVal(1) As Double
 
-    ''' <summary>
-    ''' Members start at 1, so the default value 0 matches no member.
-    ''' </summary>
     Enum DataMode
         DataZ = 1
         DataY = 2
@@ -96,9 +73,6 @@ Module PublicModule
         DataAcc = 4
     End Enum
 
-    ''' <summary>
-    ''' Bound 31 gives 32 characters, indices 0 to 31.
-    ''' </summary>
     Public Sample(31) As Char
     Public MOperator(31) As Char
 
@@ -126,9 +100,6 @@ Module PublicModule
     Public ElDialogVal As Integer
     Public AdDialogVal As Integer
 
-    ''' <summary>
-    ''' These stay Nothing until sized with ReDim.
-    ''' </summary>
     Public dx1() As Double
     Public dy1() As Double
     Public dz1() As Double
@@ -169,9 +140,6 @@ Module PublicModule
     Public dnOld As Integer
     Public SensorSerial As UInt16
 
-    ''' <summary>
-    ''' Elements default to False until set.
-    ''' </summary>
     Public FileReadFlag(4) As Boolean
     'USB Command structure
     Public commandInfo As New UsbCommandInfo

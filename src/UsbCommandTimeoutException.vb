@@ -1,6 +1,3 @@
-''' <summary>
-''' It adds nothing beyond the message, so handlers can tell it apart only by its type.
-''' </summary>
 Friend Class UsbCommandTimeoutException
     Inherits Exception
 
