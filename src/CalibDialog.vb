@@ -44,7 +44,7 @@ Public Class CalibDialog
 
         If (PublicModule.CmdMap = Cmd.Clb) Then
             If (SerialW = True) Then
-                ret = UsbModule.ParamWrite(55, 1)
+                ret = UsbModule.ParamWrite(CMD_ID_V2.SAV_SEN_SERIAL, 1)
                 If (ret <> 0) Then
                     MainForm.ResultBox.Text = "センサのシリアル番号 保存エラー"
                 End If
@@ -150,11 +150,9 @@ Public Class CalibDialog
         If (YCalibGrBox.Enabled = True) Then
 
             If (PublicModule.CmdMap = Cmd.Inf) Then
-                ' Command ids under Cmd.Inf are 15 above the other map's throughout this file:
-                ' 30/15, 35/20, 34/19, 39/24, 42/27, 43/28.
-                ret = MainForm.ReadParam(30, 0, param)
+                ret = MainForm.ReadParam(CMD_ID_V1.CHK_Y_AD, 0, param)
             Else
-                ret = MainForm.ReadParam(15, 0, param)
+                ret = MainForm.ReadParam(CMD_ID_V2.CHK_Y_AD, 0, param)
             End If
             If (ret = False) Then
                 System.Diagnostics.Debug.WriteLine("Parameter Read Error")
@@ -163,9 +161,9 @@ Public Class CalibDialog
             End If
         ElseIf (ZCalibGrBox.Enabled = True) Then
             If (PublicModule.CmdMap = Cmd.Inf) Then
-                ret = MainForm.ReadParam(35, 0, param)
+                ret = MainForm.ReadParam(CMD_ID_V1.CHK_Z_AD, 0, param)
             Else
-                ret = MainForm.ReadParam(20, 0, param)
+                ret = MainForm.ReadParam(CMD_ID_V2.CHK_Z_AD, 0, param)
             End If
             If (ret = False) Then
                 System.Diagnostics.Debug.WriteLine("Parameter Read Error")
@@ -186,7 +184,7 @@ Public Class CalibDialog
             ' The serial number is written on every Zero press. On failure it is reset to 0, and
             ' SerialW keeps its earlier value. It stays locked until Register.
             PublicModule.SensorSerial = SerialUpDn.Value
-            ret2 = UsbModule.ParamWrite(54, PublicModule.SensorSerial)
+            ret2 = UsbModule.ParamWrite(CMD_ID_V2.SEN_SERIAL, PublicModule.SensorSerial)
             If (ret2 <> 0) Then
                 TextBox1.Text = "センサのシリアル番号 設定エラー"
                 PublicModule.SensorSerial = 0
@@ -240,14 +238,14 @@ Public Class CalibDialog
         End If
 
         If (PublicModule.CmdMap = Cmd.Inf) Then
-            ret2 = UsbModule.ParamWrite(PublicModule.Y_ZeroCalib, 1)
+            ret2 = UsbModule.ParamWrite(PublicModule.Y_ZeroCalib, CalibZero)
         Else
-            ret2 = UsbModule.ParamWrite(PublicModule.YCalibValue, 1)
+            ret2 = UsbModule.ParamWrite(PublicModule.YCalibValue, CalibZero)
         End If
 
         If (ret2 <> 0) Then
-            ' &H22 is reported as a sensor detection error, not a measurement error.
-            If (ret2 = &H22) Then
+            ' A missing sensor is reported as a sensor detection error, not a measurement error.
+            If (ret2 = CMD_ERR.ANS_ID_SENSOR_NOT_DETECT) Then
                 TextBox1.Text = "センサ検出エラー"
             Else
                 TextBox1.Text = "Y軸 Zero値測定エラー"
@@ -279,7 +277,7 @@ Public Class CalibDialog
 
         If (PublicModule.CmdMap = Cmd.Clb) Then
             PublicModule.SensorSerial = SerialUpDn.Value
-            ret2 = UsbModule.ParamWrite(54, PublicModule.SensorSerial)
+            ret2 = UsbModule.ParamWrite(CMD_ID_V2.SEN_SERIAL, PublicModule.SensorSerial)
             If (ret2 <> 0) Then
                 TextBox1.Text = "センサのシリアル番号 設定エラー"
                 PublicModule.SensorSerial = 0
@@ -325,13 +323,13 @@ Public Class CalibDialog
         End If
 
         If (PublicModule.CmdMap = Cmd.Inf) Then
-            ret2 = UsbModule.ParamWrite(PublicModule.Z_ZeroCalib, 1)
+            ret2 = UsbModule.ParamWrite(PublicModule.Z_ZeroCalib, CalibZero)
         Else
-            ret2 = UsbModule.ParamWrite(PublicModule.ZCalibValue, 1)
+            ret2 = UsbModule.ParamWrite(PublicModule.ZCalibValue, CalibZero)
         End If
 
         If (ret2 <> 0) Then
-            If (ret2 = &H22) Then
+            If (ret2 = CMD_ERR.ANS_ID_SENSOR_NOT_DETECT) Then
                 TextBox1.Text = "センサ検出エラー"
             Else
                 TextBox1.Text = "Z軸 Zero値測定エラー"
@@ -394,13 +392,13 @@ Public Class CalibDialog
         End If
 
         If (PublicModule.CmdMap = Cmd.Inf) Then
-            ret2 = UsbModule.ParamWrite(PublicModule.Y_ZeroCalib, 2)
+            ret2 = UsbModule.ParamWrite(PublicModule.Y_ZeroCalib, CalibFull)
         Else
-            ret2 = UsbModule.ParamWrite(PublicModule.YCalibValue, 2)
+            ret2 = UsbModule.ParamWrite(PublicModule.YCalibValue, CalibFull)
         End If
 
         If (ret2 <> 0) Then
-            If (ret2 = &H22) Then
+            If (ret2 = CMD_ERR.ANS_ID_SENSOR_NOT_DETECT) Then
                 TextBox1.Text = "センサ検出エラー"
             Else
                 TextBox1.Text = "Y軸 Full値測定エラー"
@@ -459,12 +457,12 @@ Public Class CalibDialog
         End If
 
         If (PublicModule.CmdMap = Cmd.Inf) Then
-            ret2 = UsbModule.ParamWrite(PublicModule.Z_ZeroCalib, 2)
+            ret2 = UsbModule.ParamWrite(PublicModule.Z_ZeroCalib, CalibFull)
         Else
-            ret2 = UsbModule.ParamWrite(PublicModule.ZCalibValue, 2)
+            ret2 = UsbModule.ParamWrite(PublicModule.ZCalibValue, CalibFull)
         End If
         If (ret2 <> 0) Then
-            If (ret2 = &H22) Then
+            If (ret2 = CMD_ERR.ANS_ID_SENSOR_NOT_DETECT) Then
                 TextBox1.Text = "センサ検出エラー"
             Else
                 TextBox1.Text = "Z軸 Full値測定エラー"
@@ -644,12 +642,12 @@ Public Class CalibDialog
                         If (PublicModule.CmdMap = Cmd.Inf) Then
                             ' Writing 0 starts the measurement. The loop below waits for the same
                             ' id to read back 0.
-                            ret = UsbModule.ParamWrite(34, 0)
+                            ret = UsbModule.ParamWrite(CMD_ID_V1.Y_ACC_MEAS, 0)
                         Else
-                            ret = UsbModule.ParamWrite(19, 0)
+                            ret = UsbModule.ParamWrite(CMD_ID_V2.Y_ACC_MEAS, 0)
                         End If
                         If (ret <> 0) Then
-                            If (ret = &H22) Then
+                            If (ret = CMD_ERR.ANS_ID_SENSOR_NOT_DETECT) Then
                                 TextBox1.Text = "センサ検出 エラー"
                             Else
                                 TextBox1.Text = "Y軸応力センサの積算値測定 エラー"
@@ -667,9 +665,9 @@ Public Class CalibDialog
                         Do While yAdBuf <> 0
 
                             If (PublicModule.CmdMap = Cmd.Inf) Then
-                                ret2 = MainForm.ReadParam(34, 0, yAdBuf)
+                                ret2 = MainForm.ReadParam(CMD_ID_V1.Y_ACC_MEAS, 0, yAdBuf)
                             Else
-                                ret2 = MainForm.ReadParam(19, 0, yAdBuf)
+                                ret2 = MainForm.ReadParam(CMD_ID_V2.Y_ACC_MEAS, 0, yAdBuf)
                             End If
 
                             If ret2 = False Then
@@ -681,9 +679,9 @@ Public Class CalibDialog
                         Loop
 
                         If (PublicModule.CmdMap = Cmd.Inf) Then
-                            ret2 = MainForm.ReadParam(42, 0, YAd)
+                            ret2 = MainForm.ReadParam(CMD_ID_V1.Y_ACC_VAL, 0, YAd)
                         Else
-                            ret2 = MainForm.ReadParam(27, 0, YAd)
+                            ret2 = MainForm.ReadParam(CMD_ID_V2.Y_ACC_VAL, 0, YAd)
                         End If
 
                         If (ret2 = False) Then
@@ -699,13 +697,13 @@ Public Class CalibDialog
                         Application.DoEvents()
 
                         If (PublicModule.CmdMap = Cmd.Inf) Then
-                            ret = UsbModule.ParamWrite(39, 0)
+                            ret = UsbModule.ParamWrite(CMD_ID_V1.Z_ACC_MEAS, 0)
                         Else
-                            ret = UsbModule.ParamWrite(24, 0)
+                            ret = UsbModule.ParamWrite(CMD_ID_V2.Z_ACC_MEAS, 0)
                         End If
 
                         If (ret <> 0) Then
-                            If (ret = &H22) Then
+                            If (ret = CMD_ERR.ANS_ID_SENSOR_NOT_DETECT) Then
                                 TextBox1.Text = "センサ検出 エラー"
                             Else
                                 TextBox1.Text = "Z軸荷重センサの積算値測定 エラー"
@@ -719,9 +717,9 @@ Public Class CalibDialog
                         Do While ZadBuf <> 0
 
                             If (PublicModule.CmdMap = Cmd.Inf) Then
-                                ret2 = MainForm.ReadParam(39, 0, ZadBuf)
+                                ret2 = MainForm.ReadParam(CMD_ID_V1.Z_ACC_MEAS, 0, ZadBuf)
                             Else
-                                ret2 = MainForm.ReadParam(24, 0, ZadBuf)
+                                ret2 = MainForm.ReadParam(CMD_ID_V2.Z_ACC_MEAS, 0, ZadBuf)
                             End If
 
                             If ret2 = False Then
@@ -733,9 +731,9 @@ Public Class CalibDialog
                         Loop
 
                         If (PublicModule.CmdMap = Cmd.Inf) Then
-                            ret2 = MainForm.ReadParam(43, 0, ZAd)
+                            ret2 = MainForm.ReadParam(CMD_ID_V1.Z_ACC_VAL, 0, ZAd)
                         Else
-                            ret2 = MainForm.ReadParam(28, 0, ZAd)
+                            ret2 = MainForm.ReadParam(CMD_ID_V2.Z_ACC_VAL, 0, ZAd)
                         End If
 
                         If (ret2 = False) Then

@@ -8,7 +8,7 @@ Public Class HrCorrVal
         Dim SumXY As Double = 0
         Dim a As Double
         Dim b As Double
-        Dim Val As Integer
+        Dim res As Integer
 
         ReDim HrTmpVal(HrValLstBox.Items.Count - 1)
 
@@ -52,25 +52,25 @@ Public Class HrCorrVal
         HrCorr1 = Int(a + 0.5)
         HrCorr2 = Int(b + 0.5)
 
-        If CmdMap = 1 Then
-            Val = ParamWrite(50, HrCorr1)
+        If CmdMap = Cmd.Inf Then
+            res = ParamWrite(CMD_ID_V1.HR_CORR1, HrCorr1)
         Else
-            Val = ParamWrite(44, HrCorr1)
+            res = ParamWrite(CMD_ID_V2.HR_CORR1, HrCorr1)
         End If
 
-        If Val <> 0 Then
+        If res <> 0 Then
             MainForm.ResultBox.Text = "HR補正定数(傾き) 設定エラー"
         End If
 
-        If CmdMap = 1 Then
-            Val = ParamWrite(62, HrCorr2)
+        If CmdMap = Cmd.Inf Then
+            res = ParamWrite(CMD_ID_V1.HR_CORR2, HrCorr2)
         Else
-            Val = ParamWrite(45, HrCorr2)
+            res = ParamWrite(CMD_ID_V2.HR_CORR2, HrCorr2)
         End If
 
 
         ' A failure here replaces any slope error message.
-        If Val <> 0 Then
+        If res <> 0 Then
             MainForm.ResultBox.Text = "HR補正定数(y切片) 設定エラー"
         End If
 
@@ -85,12 +85,12 @@ Public Class HrCorrVal
     End Sub
 
     Private Sub AddButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddButton.Click
-        Dim Str As String
+        Dim pairText As String
         If CorrValInput.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ' Reads the entry at index Count, so CorrValInput must have stored the new pair there
             ' before returning OK.
-            Str = "(" + HrRealVal(HrValLstBox.Items.Count).ToString + ", " + HrMeasVal(HrValLstBox.Items.Count).ToString + ")"
-            HrValLstBox.Items.Add(Str)
+            pairText = "(" + HrRealVal(HrValLstBox.Items.Count).ToString + ", " + HrMeasVal(HrValLstBox.Items.Count).ToString + ")"
+            HrValLstBox.Items.Add(pairText)
         End If
     End Sub
 

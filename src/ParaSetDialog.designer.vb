@@ -22,9 +22,9 @@ Partial Class ParaSetDialog
         Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel
         Me.OK_Button = New System.Windows.Forms.Button
         Me.Cancel_Button = New System.Windows.Forms.Button
-        Me.NormalRedioBtn = New System.Windows.Forms.RadioButton
-        Me.HRRedioBtn = New System.Windows.Forms.RadioButton
-        Me.ConstRedioBtn = New System.Windows.Forms.RadioButton
+        Me.NormalRdoBtn = New System.Windows.Forms.RadioButton
+        Me.HRRdoBtn = New System.Windows.Forms.RadioButton
+        Me.ConstRdoBtn = New System.Windows.Forms.RadioButton
         Me.MaxLodLabel = New System.Windows.Forms.Label
         Me.MaxLodUnitLabel = New System.Windows.Forms.Label
         Me.StaLodLabel = New System.Windows.Forms.Label
@@ -104,39 +104,39 @@ Partial Class ParaSetDialog
         Me.Cancel_Button.TabIndex = 1
         Me.Cancel_Button.Text = "キャンセル"
         '
-        'NormalRedioBtn
+        'NormalRdoBtn
         '
-        Me.NormalRedioBtn.AutoSize = True
-        Me.NormalRedioBtn.Checked = True
-        Me.NormalRedioBtn.Location = New System.Drawing.Point(5, 18)
-        Me.NormalRedioBtn.Name = "NormalRedioBtn"
-        Me.NormalRedioBtn.Size = New System.Drawing.Size(71, 16)
-        Me.NormalRedioBtn.TabIndex = 1
-        Me.NormalRedioBtn.TabStop = True
-        Me.NormalRedioBtn.Text = "通常測定"
-        Me.NormalRedioBtn.UseVisualStyleBackColor = True
+        Me.NormalRdoBtn.AutoSize = True
+        Me.NormalRdoBtn.Checked = True
+        Me.NormalRdoBtn.Location = New System.Drawing.Point(5, 18)
+        Me.NormalRdoBtn.Name = "NormalRdoBtn"
+        Me.NormalRdoBtn.Size = New System.Drawing.Size(71, 16)
+        Me.NormalRdoBtn.TabIndex = 1
+        Me.NormalRdoBtn.TabStop = True
+        Me.NormalRdoBtn.Text = "通常測定"
+        Me.NormalRdoBtn.UseVisualStyleBackColor = True
         '
-        'HRRedioBtn
+        'HRRdoBtn
         '
-        Me.HRRedioBtn.AutoSize = True
-        Me.HRRedioBtn.Location = New System.Drawing.Point(5, 44)
-        Me.HRRedioBtn.Name = "HRRedioBtn"
-        Me.HRRedioBtn.Size = New System.Drawing.Size(71, 16)
-        Me.HRRedioBtn.TabIndex = 2
-        Me.HRRedioBtn.TabStop = True
-        Me.HRRedioBtn.Text = "硬度測定"
-        Me.HRRedioBtn.UseVisualStyleBackColor = True
+        Me.HRRdoBtn.AutoSize = True
+        Me.HRRdoBtn.Location = New System.Drawing.Point(5, 44)
+        Me.HRRdoBtn.Name = "HRRdoBtn"
+        Me.HRRdoBtn.Size = New System.Drawing.Size(71, 16)
+        Me.HRRdoBtn.TabIndex = 2
+        Me.HRRdoBtn.TabStop = True
+        Me.HRRdoBtn.Text = "硬度測定"
+        Me.HRRdoBtn.UseVisualStyleBackColor = True
         '
-        'ConstRedioBtn
+        'ConstRdoBtn
         '
-        Me.ConstRedioBtn.AutoSize = True
-        Me.ConstRedioBtn.Location = New System.Drawing.Point(5, 70)
-        Me.ConstRedioBtn.Name = "ConstRedioBtn"
-        Me.ConstRedioBtn.Size = New System.Drawing.Size(83, 16)
-        Me.ConstRedioBtn.TabIndex = 3
-        Me.ConstRedioBtn.TabStop = True
-        Me.ConstRedioBtn.Text = "定荷重測定"
-        Me.ConstRedioBtn.UseVisualStyleBackColor = True
+        Me.ConstRdoBtn.AutoSize = True
+        Me.ConstRdoBtn.Location = New System.Drawing.Point(5, 70)
+        Me.ConstRdoBtn.Name = "ConstRdoBtn"
+        Me.ConstRdoBtn.Size = New System.Drawing.Size(83, 16)
+        Me.ConstRdoBtn.TabIndex = 3
+        Me.ConstRdoBtn.TabStop = True
+        Me.ConstRdoBtn.Text = "定荷重測定"
+        Me.ConstRdoBtn.UseVisualStyleBackColor = True
         '
         'MaxLodLabel
         '
@@ -338,9 +338,9 @@ Partial Class ParaSetDialog
         '
         'MeasModeGroupBox
         '
-        Me.MeasModeGroupBox.Controls.Add(Me.NormalRedioBtn)
-        Me.MeasModeGroupBox.Controls.Add(Me.HRRedioBtn)
-        Me.MeasModeGroupBox.Controls.Add(Me.ConstRedioBtn)
+        Me.MeasModeGroupBox.Controls.Add(Me.NormalRdoBtn)
+        Me.MeasModeGroupBox.Controls.Add(Me.HRRdoBtn)
+        Me.MeasModeGroupBox.Controls.Add(Me.ConstRdoBtn)
         Me.MeasModeGroupBox.Location = New System.Drawing.Point(6, 118)
         Me.MeasModeGroupBox.Name = "MeasModeGroupBox"
         Me.MeasModeGroupBox.Size = New System.Drawing.Size(93, 94)
@@ -535,9 +535,9 @@ Partial Class ParaSetDialog
     Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents OK_Button As System.Windows.Forms.Button
     Friend WithEvents Cancel_Button As System.Windows.Forms.Button
-    Friend WithEvents NormalRedioBtn As System.Windows.Forms.RadioButton
-    Friend WithEvents HRRedioBtn As System.Windows.Forms.RadioButton
-    Friend WithEvents ConstRedioBtn As System.Windows.Forms.RadioButton
+    Friend WithEvents NormalRdoBtn As System.Windows.Forms.RadioButton
+    Friend WithEvents HRRdoBtn As System.Windows.Forms.RadioButton
+    Friend WithEvents ConstRdoBtn As System.Windows.Forms.RadioButton
     Friend WithEvents MaxLodLabel As System.Windows.Forms.Label
     Friend WithEvents MaxLodUnitLabel As System.Windows.Forms.Label
     Friend WithEvents StaLodLabel As System.Windows.Forms.Label

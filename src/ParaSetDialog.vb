@@ -35,12 +35,11 @@ Public Class ParaSetDialog
         ' SenNum itself.
         If SenNum <> tmpSenNum Then
             SenNum = tmpSenNum
-            ' CmdMap picks the parameter numbering. One number means different things in each map:
-            ' 46 is the sensor in map 1 but the EEPROM save otherwise.
-            If CmdMap = 1 Then
-                prog = ParamWrite(46, SenNum)
+            ' CmdMap picks the parameter numbering.
+            If CmdMap = Cmd.Inf Then
+                prog = ParamWrite(CMD_ID_V1.CUR_SENSOR, SenNum)
             Else
-                prog = ParamWrite(31, SenNum)
+                prog = ParamWrite(CMD_ID_V2.CUR_SENSOR, SenNum)
             End If
             If prog = 0 Then
                 chgflg = True
@@ -51,10 +50,10 @@ Public Class ParaSetDialog
 
         If MeasMode <> tmpMeasMode Then
             MeasMode = tmpMeasMode
-            If CmdMap = 1 Then
-                prog = ParamWrite(45, MeasMode)
+            If CmdMap = Cmd.Inf Then
+                prog = ParamWrite(CMD_ID_V1.MEAS_MODE, MeasMode)
             Else
-                prog = ParamWrite(30, MeasMode)
+                prog = ParamWrite(CMD_ID_V2.MEAS_MODE, MeasMode)
             End If
             If prog = 0 Then
                 chgflg = True
@@ -65,12 +64,12 @@ Public Class ParaSetDialog
 
         ' Hardness mode always sends sampling code 6, the 480 回/s button, even when unchanged.
         ' This also sets chgflg, so an EEPROM save follows.
-        If MeasMode = 1 Then
+        If MeasMode = HR Then
             SmpSpd = 6
-            If CmdMap = 1 Then
-                prog = ParamWrite(51, 6)
+            If CmdMap = Cmd.Inf Then
+                prog = ParamWrite(CMD_ID_V1.SAMP_SPEED, 6)
             Else
-                prog = ParamWrite(35, 6)
+                prog = ParamWrite(CMD_ID_V2.SAMP_SPEED, 6)
             End If
             If prog = 0 Then
                 chgflg = True
@@ -80,10 +79,10 @@ Public Class ParaSetDialog
         Else
             If SmpSpd <> tmpSmpSpd Then
                 SmpSpd = tmpSmpSpd
-                If CmdMap = 1 Then
-                    prog = ParamWrite(51, SmpSpd)
+                If CmdMap = Cmd.Inf Then
+                    prog = ParamWrite(CMD_ID_V1.SAMP_SPEED, SmpSpd)
                 Else
-                    prog = ParamWrite(35, SmpSpd)
+                    prog = ParamWrite(CMD_ID_V2.SAMP_SPEED, SmpSpd)
                 End If
                 If prog = 0 Then
                     chgflg = True
@@ -95,10 +94,10 @@ Public Class ParaSetDialog
 
         If StaLod <> tmpStaLod Then
             StaLod = tmpStaLod
-            If CmdMap = 1 Then
-                prog = ParamWrite(56, StaLod)
+            If CmdMap = Cmd.Inf Then
+                prog = ParamWrite(CMD_ID_V1.Z_STA_LOD, StaLod)
             Else
-                prog = ParamWrite(40, StaLod)
+                prog = ParamWrite(CMD_ID_V2.Z_STA_LOD, StaLod)
             End If
             If prog = 0 Then
                 chgflg = True
@@ -109,10 +108,10 @@ Public Class ParaSetDialog
 
         If EndLod <> tmpEndLod Then
             EndLod = tmpEndLod
-            If CmdMap = 1 Then
-                prog = ParamWrite(57, EndLod)
+            If CmdMap = Cmd.Inf Then
+                prog = ParamWrite(CMD_ID_V1.Z_END_LOD, EndLod)
             Else
-                prog = ParamWrite(41, EndLod)
+                prog = ParamWrite(CMD_ID_V2.Z_END_LOD, EndLod)
             End If
             If prog = 0 Then
                 chgflg = True
@@ -123,10 +122,10 @@ Public Class ParaSetDialog
 
         If YSpd <> tmpYSpd Then
             YSpd = tmpYSpd
-            If CmdMap = 1 Then
-                prog = ParamWrite(52, YSpd)
+            If CmdMap = Cmd.Inf Then
+                prog = ParamWrite(CMD_ID_V1.Y_AXIS_SPD, YSpd)
             Else
-                prog = ParamWrite(36, YSpd)
+                prog = ParamWrite(CMD_ID_V2.Y_AXIS_SPD, YSpd)
             End If
             If prog = 0 Then
                 chgflg = True
@@ -137,10 +136,10 @@ Public Class ParaSetDialog
 
         If ZSpd <> tmpZSpd Then
             ZSpd = tmpZSpd
-            If CmdMap = 1 Then
-                prog = ParamWrite(53, ZSpd)
+            If CmdMap = Cmd.Inf Then
+                prog = ParamWrite(CMD_ID_V1.Z_AXIS_SPD, ZSpd)
             Else
-                prog = ParamWrite(37, ZSpd)
+                prog = ParamWrite(CMD_ID_V2.Z_AXIS_SPD, ZSpd)
             End If
             If prog = 0 Then
                 chgflg = True
@@ -151,10 +150,10 @@ Public Class ParaSetDialog
 
         If YDist <> tmpYDist Then
             YDist = tmpYDist
-            If CmdMap = 1 Then
-                prog = ParamWrite(49, YDist)
+            If CmdMap = Cmd.Inf Then
+                prog = ParamWrite(CMD_ID_V1.TEST_DIST, YDist)
             Else
-                prog = ParamWrite(34, YDist)
+                prog = ParamWrite(CMD_ID_V2.TEST_DIST, YDist)
             End If
             If prog = 0 Then
                 chgflg = True
@@ -166,10 +165,10 @@ Public Class ParaSetDialog
         ' chgflg can also come from an earlier sensor change in this dialog, so the save runs even
         ' when nothing else changed.
         If chgflg Then
-            If CmdMap = 1 Then
-                prog = ParamWrite(60, 1)
+            If CmdMap = Cmd.Inf Then
+                prog = ParamWrite(CMD_ID_V1.WRITE_EEP, 1)
             Else
-                prog = ParamWrite(46, 1)
+                prog = ParamWrite(CMD_ID_V2.WRITE_EEP, 1)
             End If
             If prog <> 0 Then
                 MainForm.ResultBox.Text = "EEPROM書き込みエラー"
@@ -212,18 +211,18 @@ Public Class ParaSetDialog
         Me.Close()
     End Sub
 
-    Private Sub NormalRedioBtn_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NormalRedioBtn.CheckedChanged
-        If NormalRedioBtn.Checked Then
+    Private Sub NormalRdoBtn_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NormalRdoBtn.CheckedChanged
+        If NormalRdoBtn.Checked Then
             ' In constant-load mode the start spinner holds the constant load. Going back to
             ' normal, that load becomes the end load and the start returns to 0. End is set first
             ' so start's maximum is not exceeded.
-            If tmpMeasMode = 2 Then
+            If tmpMeasMode = CONST_MODE Then
                 EndLodUpDn.Value = tmpStaLod / 100
                 StaLodUpDn.Value = 0
             End If
             EndLodUpDn.Minimum = StaLodUpDn.Value
             StaLodUpDn.Maximum = EndLodUpDn.Value
-            tmpMeasMode = 0
+            tmpMeasMode = NORMAL
             EndLodLabel.Enabled = True
             EndLodUpDn.Enabled = True
             EndLodUnitLabel.Enabled = True
@@ -240,15 +239,15 @@ Public Class ParaSetDialog
 
     End Sub
 
-    Private Sub HRRedioBtn_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HRRedioBtn.CheckedChanged
-        If HRRedioBtn.Checked Then
+    Private Sub HRRdoBtn_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HRRdoBtn.CheckedChanged
+        If HRRdoBtn.Checked Then
             ' Hardness needs a full scale of at least 15 Kgf, the fixed end load below. Otherwise
             ' the dialog falls back to normal mode.
             If MaxLod < 15 Then
-                NormalRedioBtn.Checked = True
+                NormalRdoBtn.Checked = True
                 Exit Sub
             End If
-            tmpMeasMode = 1
+            tmpMeasMode = HR
             ' 1500 and 300 are hundredths: 15.00 and 3.00 Kgf.
             tmpEndLod = 1500
             EndLodUpDn.Value = tmpEndLod / 100
@@ -273,14 +272,14 @@ Public Class ParaSetDialog
         End If
     End Sub
 
-    Private Sub ConstRedioBtn_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConstRedioBtn.CheckedChanged
-        If ConstRedioBtn.Checked Then
+    Private Sub ConstRdoBtn_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConstRdoBtn.CheckedChanged
+        If ConstRdoBtn.Checked Then
             ' Coming from normal or hardness, the previous end load becomes the constant load.
-            If tmpMeasMode = 0 Or tmpMeasMode = 1 Then
+            If tmpMeasMode = NORMAL Or tmpMeasMode = HR Then
                 StaLodUpDn.Value = tmpEndLod / 100
                 EndLodUpDn.Value = MaxLod
             End If
-            tmpMeasMode = 2
+            tmpMeasMode = CONST_MODE
             ' In constant-load mode the end is pinned to the full scale and its spinner is
             ' disabled.
             EndLodUpDn.Value = MaxLod
@@ -372,12 +371,12 @@ Public Class ParaSetDialog
         ' further down to override them.
         tmpMeasMode = MeasMode
         Select Case MeasMode
-            Case 0
-                NormalRedioBtn.Checked = True
-            Case 1
-                HRRedioBtn.Checked = True
-            Case 2
-                ConstRedioBtn.Checked = True
+            Case NORMAL
+                NormalRdoBtn.Checked = True
+            Case HR
+                HRRdoBtn.Checked = True
+            Case CONST_MODE
+                ConstRdoBtn.Checked = True
         End Select
 
         tmpYDist = YDist
@@ -422,47 +421,47 @@ Public Class ParaSetDialog
         EndLodUpDn.Minimum = StaLodUpDn.Value
         StaLodUpDn.Maximum = EndLodUpDn.Value
 
-        If CmdMap = 2 Then
+        If CmdMap = Cmd.Clb Then
             SerialTxtBox.Text = SensorSerial.ToString
         End If
 
-        If CmdMap = 1 Then
+        If CmdMap = Cmd.Inf Then
             ' Read failures here are only logged; loading continues.
-            If Not MainForm.ReadParam(32, 0, Y_AdZero) Then
+            If Not MainForm.ReadParam(CMD_ID_V1.Y_CALIB_ZERO, 0, Y_AdZero) Then
                 Debug.WriteLine("Parameter Read Error")
             End If
         Else
-            If Not MainForm.ReadParam(17, 0, Y_AdZero) Then
+            If Not MainForm.ReadParam(CMD_ID_V2.Y_CALIB_ZERO, 0, Y_AdZero) Then
                 Debug.WriteLine("Parameter Read Error")
             End If
         End If
 
-        If CmdMap = 1 Then
-            If Not MainForm.ReadParam(33, 0, Y_AdFull) Then
+        If CmdMap = Cmd.Inf Then
+            If Not MainForm.ReadParam(CMD_ID_V1.Y_CALIB_FULL, 0, Y_AdFull) Then
                 Debug.WriteLine("Parameter Read Error")
             End If
         Else
-            If Not MainForm.ReadParam(18, 0, Y_AdFull) Then
+            If Not MainForm.ReadParam(CMD_ID_V2.Y_CALIB_FULL, 0, Y_AdFull) Then
                 Debug.WriteLine("Parameter Read Error")
             End If
         End If
 
-        If CmdMap = 1 Then
-            If Not MainForm.ReadParam(37, 0, Z_AdZero) Then
+        If CmdMap = Cmd.Inf Then
+            If Not MainForm.ReadParam(CMD_ID_V1.Z_CALIB_ZERO, 0, Z_AdZero) Then
                 Debug.WriteLine("Parameter Read Error")
             End If
         Else
-            If Not MainForm.ReadParam(22, 0, Z_AdZero) Then
+            If Not MainForm.ReadParam(CMD_ID_V2.Z_CALIB_ZERO, 0, Z_AdZero) Then
                 Debug.WriteLine("Parameter Read Error")
             End If
         End If
 
-        If CmdMap = 1 Then
-            If Not MainForm.ReadParam(38, 0, Z_AdFull) Then
+        If CmdMap = Cmd.Inf Then
+            If Not MainForm.ReadParam(CMD_ID_V1.Z_CALIB_FULL, 0, Z_AdFull) Then
                 Debug.WriteLine("Parameter Read Error")
             End If
         Else
-            If Not MainForm.ReadParam(23, 0, Z_AdFull) Then
+            If Not MainForm.ReadParam(CMD_ID_V2.Z_CALIB_FULL, 0, Z_AdFull) Then
                 Debug.WriteLine("Parameter Read Error")
             End If
         End If
@@ -477,10 +476,10 @@ Public Class ParaSetDialog
             tmpSenNum = SensorUpDn.Value
             ' Written at once so the calibration values below come from the newly selected sensor.
             If tmpSenNum <> SenNum Then
-                If CmdMap = 1 Then
-                    work = ParamWrite(46, tmpSenNum)
+                If CmdMap = Cmd.Inf Then
+                    work = ParamWrite(CMD_ID_V1.CUR_SENSOR, tmpSenNum)
                 Else
-                    work = ParamWrite(31, tmpSenNum)
+                    work = ParamWrite(CMD_ID_V2.CUR_SENSOR, tmpSenNum)
                 End If
                 If work = 0 Then
                     SenNum = tmpSenNum
@@ -495,44 +494,44 @@ Public Class ParaSetDialog
                 End If
                 ' Reloads the Y and Z A/D zero and full values, full-scale load and Y full scale
                 ' for the new sensor.
-                If CmdMap = 1 Then
-                    result = MainForm.ReadParam(32, 0, Y_AdZero)
+                If CmdMap = Cmd.Inf Then
+                    result = MainForm.ReadParam(CMD_ID_V1.Y_CALIB_ZERO, 0, Y_AdZero)
                 Else
-                    result = MainForm.ReadParam(17, 0, Y_AdZero)
+                    result = MainForm.ReadParam(CMD_ID_V2.Y_CALIB_ZERO, 0, Y_AdZero)
                 End If
                 If Not result Then
                     MainForm.ResultBox.Text = "Y軸 零A/D値 読み出しエラー"
                 End If
-                If CmdMap = 1 Then
-                    result = MainForm.ReadParam(33, 0, Y_AdFull)
+                If CmdMap = Cmd.Inf Then
+                    result = MainForm.ReadParam(CMD_ID_V1.Y_CALIB_FULL, 0, Y_AdFull)
                 Else
-                    result = MainForm.ReadParam(18, 0, Y_AdFull)
+                    result = MainForm.ReadParam(CMD_ID_V2.Y_CALIB_FULL, 0, Y_AdFull)
                 End If
                 If Not result Then
                     MainForm.ResultBox.Text = "Y軸 フルA/D値 読み出しエラー"
                 End If
 
-                If CmdMap = 1 Then
-                    result = MainForm.ReadParam(37, 0, Z_AdZero)
+                If CmdMap = Cmd.Inf Then
+                    result = MainForm.ReadParam(CMD_ID_V1.Z_CALIB_ZERO, 0, Z_AdZero)
                 Else
-                    result = MainForm.ReadParam(22, 0, Z_AdZero)
+                    result = MainForm.ReadParam(CMD_ID_V2.Z_CALIB_ZERO, 0, Z_AdZero)
                 End If
                 If Not result Then
                     MainForm.ResultBox.Text = "Z軸 零A/D値 読み出しエラー"
                 End If
-                If CmdMap = 1 Then
-                    result = MainForm.ReadParam(38, 0, Z_AdFull)
+                If CmdMap = Cmd.Inf Then
+                    result = MainForm.ReadParam(CMD_ID_V1.Z_CALIB_FULL, 0, Z_AdFull)
                 Else
-                    result = MainForm.ReadParam(23, 0, Z_AdFull)
+                    result = MainForm.ReadParam(CMD_ID_V2.Z_CALIB_FULL, 0, Z_AdFull)
                 End If
                 If Not result Then
                     MainForm.ResultBox.Text = "Z軸 フルA/D値 読み出しエラー"
                 End If
 
-                If CmdMap = 1 Then
-                    result = MainForm.ReadParam(55, 0, MaxLod)
+                If CmdMap = Cmd.Inf Then
+                    result = MainForm.ReadParam(CMD_ID_V1.Z_FULL_SCALE, 0, MaxLod)
                 Else
-                    result = MainForm.ReadParam(39, 0, MaxLod)
+                    result = MainForm.ReadParam(CMD_ID_V2.Z_FULL_SCALE, 0, MaxLod)
                 End If
                 If Not result Then
                     MainForm.ResultBox.Text = "Z軸 最大荷重値 読み出しエラー"
@@ -541,22 +540,22 @@ Public Class ParaSetDialog
                     ' The end load is limited to the new sensor's full scale.
                     EndLodUpDn.Maximum = MaxLod
                 End If
-                If CmdMap = 1 Then
-                    result = MainForm.ReadParam(54, 0, YFullSc)
+                If CmdMap = Cmd.Inf Then
+                    result = MainForm.ReadParam(CMD_ID_V1.Y_FULL_SCALE, 0, YFullSc)
                 Else
-                    result = MainForm.ReadParam(38, 0, YFullSc)
+                    result = MainForm.ReadParam(CMD_ID_V2.Y_FULL_SCALE, 0, YFullSc)
                 End If
                 If Not result Then
                     MainForm.ResultBox.Text = "Y軸最大応力 読み出しエラー"
                 End If
 
-                If CmdMap = 1 Then
+                If CmdMap = Cmd.Inf Then
                     SerialLbl.Visible = False
                     SerialTxtBox.Visible = False
                 Else
                     SerialLbl.Visible = True
                     SerialTxtBox.Visible = True
-                    result = MainForm.ReadParam(54, 0, SensorSerial)
+                    result = MainForm.ReadParam(CMD_ID_V2.SEN_SERIAL, 0, SensorSerial)
                     If Not result Then
                         MainForm.ResultBox.Text = "センサのシリアル番号 読み出しエラー"
                     End If

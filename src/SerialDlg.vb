@@ -7,7 +7,7 @@ Public Class SerialDlg
     Private Sub ReadBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReadBtn.Click
         Dim val As Integer
 
-        MainForm.ReadParam(4, 0, val)
+        MainForm.ReadParam(CMD_ID.SERIAL, 0, val)
         SerialTxt.Text = val.ToString()
     End Sub
 
@@ -19,20 +19,18 @@ Public Class SerialDlg
         If Not Integer.TryParse(SerialTxt.Text, val) OrElse val < 53100 Then
             SerialTxt.Text = "Invalid Serial Number"
             Return
-        ElseIf ParamWrite(4, &HA500) Then
+        ElseIf ParamWrite(CMD_ID.SERIAL, &HA500) Then
             SerialTxt.Text = "Serial Number Write Error(0)"
             Return
-        ElseIf ParamWrite(4, &HA501) Then
+        ElseIf ParamWrite(CMD_ID.SERIAL, &HA501) Then
             SerialTxt.Text = "Serial Number Write Error(1)"
             Return
-        ElseIf ParamWrite(4, &HA502) Then
+        ElseIf ParamWrite(CMD_ID.SERIAL, &HA502) Then
             SerialTxt.Text = "Serial Number Write Error(2)"
             Return
-        ElseIf ParamWrite(4, val) Then
+        ElseIf ParamWrite(CMD_ID.SERIAL, val) Then
             SerialTxt.Text = "Serial Number Write Error(3)"
             Return
-        Else
-
         End If
     End Sub
 

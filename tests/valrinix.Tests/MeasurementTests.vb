@@ -67,13 +67,13 @@ Public Class MeasurementTests
         Ui.Run(Sub()
                    Configure(0, 2, 100, 3, 0, 1000)
                    Ui.OnOpen(Of ParaSetDialog)(Sub(d)
-                                                   d.HRRedioBtn.Checked = True
+                                                   d.HRRdoBtn.Checked = True
                                                    d.ZSpdUpDn.Value = 0.3D
                                                    d.OK_Button.PerformClick()
                                                End Sub)
                    program.Form.ParaSetToolStripMenuItem.PerformClick()
                    Ui.OnOpen(Of ParaSetDialog)(Sub(d)
-                                                   d.NormalRedioBtn.Checked = True
+                                                   d.NormalRdoBtn.Checked = True
                                                    d.SmpSpd3RdoBtn.Checked = True
                                                    d.OK_Button.PerformClick()
                                                End Sub)
