@@ -1,5 +1,5 @@
 ''' <summary>
-''' Notice that full-scale calibration is missing; OK closes it with DialogResult.OK.
+''' Notice that full-scale calibration is missing.
 ''' </summary>
 Public Class CalibErrorFull
 

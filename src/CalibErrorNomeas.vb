@@ -1,5 +1,5 @@
 ''' <summary>
-''' Notice that no calibration data exists yet; its control box is hidden.
+''' Notice that no calibration data exists yet.
 ''' </summary>
 Public Class CalibErrorNomeas
 

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Notice that no-load calibration data is missing; unlike its siblings it sets no AcceptButton.
+''' Notice that no-load calibration data is missing.
 ''' </summary>
 Public Class CalibErrorZero
 

@@ -1,12 +1,12 @@
 Public Class CorrValInput
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
-        Dim var As Double
+        Dim measVal As Double
         ' A box that holds no number is refused, and the dialog stays open.
         If Not (IsNumeric(TrueValTxtBox.Text) And IsNumeric(MeasValTxtBox.Text)) Then Exit Sub
-        var = CDbl(MeasValTxtBox.Text)
+        measVal = CDbl(MeasValTxtBox.Text)
         ' A zero measured value stores nothing and returns Cancel, so no pair is listed.
-        If var <> 0 Then
+        If measVal <> 0 Then
             ' Both arrays keep old entries and grow together; with 3 list items the new pair goes
             ' at index 3.
             ReDim Preserve HrRealVal(HrCorrVal.HrValLstBox.Items.Count)
@@ -26,9 +26,6 @@ Public Class CorrValInput
         Me.Close()
     End Sub
 
-    ''' <summary>
-    ''' Each load starts both boxes empty.
-    ''' </summary>
     Private Sub CorrValInput_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.TrueValTxtBox.Text = ""
         Me.MeasValTxtBox.Text = ""

@@ -1,6 +1,3 @@
-''' <summary>
-''' Only the OK button or Enter gives OK; Cancel, Esc or closing the window gives Cancel.
-''' </summary>
 Public Class DelDlg
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click

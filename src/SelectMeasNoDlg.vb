@@ -1,7 +1,6 @@
 Public Class SelectMeasNoDlg
 
     Private Sub OK_Button_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles OK_Button.Click
-        ' NumericUpDown1 has a minimum of 1, so the chosen number is never below 1.
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub

@@ -1,6 +1,6 @@
 Partial Public NotInheritable Class StartupSplash
 
-    Private Sub SplashScreen1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub StartupSplash_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         'Application title
         ApplicationTitle.Text = "VALRINIX Data Analysis Program"
 

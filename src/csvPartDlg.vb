@@ -1,8 +1,5 @@
 Public Class csvPartDlg
 
-    ''' <summary>
-    ''' OK returns with csvFullSave holding whichever choice was last checked.
-    ''' </summary>
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()
@@ -13,10 +10,6 @@ Public Class csvPartDlg
         Me.Close()
     End Sub
 
-    ''' <summary>
-    ''' Only the button that becomes checked writes csvFullSave, so the event raised for the button
-    ''' being unchecked leaves the flag unchanged.
-    ''' </summary>
     Private Sub SaveFullRdoBtn_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveFullRdoBtn.CheckedChanged
         If SaveFullRdoBtn.Checked Then
             SavePartRdoBtn.Checked = False
@@ -31,9 +24,6 @@ Public Class csvPartDlg
         End If
     End Sub
 
-    ''' <summary>
-    ''' Each time the dialog loads, whole-record saving starts out selected.
-    ''' </summary>
     Private Sub csvPartDlg_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         SaveFullRdoBtn.Checked = True
     End Sub
