@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.IO.Ports
 Imports NationalInstruments.UI
 Imports NationalInstruments.UI.WindowsForms
 Partial Public Class MainForm
@@ -9,10 +8,10 @@ Partial Public Class MainForm
         ' 測定パラメータ 読み込み (カレントブロックに書き込む) 
         '  Output:  True:正常終了　False:異常終了()
         Dim res As Boolean
-        Dim tmp As Integer
+        Dim springConst As Integer
 
         '   コマンドマッピング Read
-        res = ReadParam(3, 0, CmdMap)
+        res = ReadParam(CMD_ID.CMD_MAP, 0, CmdMap)
         If res = False Then
             ResultBox.Text = "コマンドマッピング 読み出しエラー"
             Return False
@@ -20,234 +19,234 @@ Partial Public Class MainForm
         ResultBox.Text = ""
         ' CmdMap selects which parameter ID table the device uses. The same settings have
         ' different IDs in the two maps.
-        If CmdMap = 1 Then
+        If CmdMap = Cmd.Inf Then
             '   センサー番号 Read 
-            res = ReadParam(46, 0, SenNum)
+            res = ReadParam(CMD_ID_V1.CUR_SENSOR, 0, SenNum)
 
             If res = False Then
                 ResultBox.Text = "センサ番号 読み出しエラー"
                 Return False
             End If
             '   測定モード Read 
-            res = ReadParam(45, 0, MeasMode)
+            res = ReadParam(CMD_ID_V1.MEAS_MODE, 0, MeasMode)
 
             If res = False Then
                 ResultBox.Text = "測定モード 読み出しエラー"
                 Return False
             End If
             '   Y軸移動距離 Read 
-            res = ReadParam(49, 0, YDist)
+            res = ReadParam(CMD_ID_V1.TEST_DIST, 0, YDist)
 
             If res = False Then
                 ResultBox.Text = "Y軸移動距離 読み出しエラー"
                 Return False
             End If
             '   HR補正定数[0:slop,1:offset] Read 
-            res = ReadParam(50, 0, HrCorr1)
+            res = ReadParam(CMD_ID_V1.HR_CORR1, 0, HrCorr1)
 
             If res = False Then
                 ResultBox.Text = "HR補正定数(傾き) 読み出しエラー"
                 Return False
             End If
-            res = ReadParam(62, 0, HrCorr2)
+            res = ReadParam(CMD_ID_V1.HR_CORR2, 0, HrCorr2)
 
             If res = False Then
                 ResultBox.Text = "HR補正定数(y切片) 読み出しエラー"
                 Return False
             End If
             '   サンプリング速度 Read 
-            res = ReadParam(51, 0, SmpSpd)
+            res = ReadParam(CMD_ID_V1.SAMP_SPEED, 0, SmpSpd)
 
             If res = False Then
                 ResultBox.Text = "サンプリング速度 読み出しエラー"
                 Return False
             End If
             '   Y軸 移動速度 Read 
-            res = ReadParam(52, 0, YSpd)
+            res = ReadParam(CMD_ID_V1.Y_AXIS_SPD, 0, YSpd)
 
             If res = False Then
                 ResultBox.Text = "Y軸 移動速度 読み出しエラー"
                 Return False
             End If
             '   Z軸 移動速度 Read 
-            res = ReadParam(53, 0, ZSpd)
+            res = ReadParam(CMD_ID_V1.Z_AXIS_SPD, 0, ZSpd)
 
             If res = False Then
                 ResultBox.Text = "Z軸 移動速度 読み出しエラー"
                 Return False
             End If
             '   Z軸 最大荷重値 
-            res = ReadParam(55, 0, MaxLod)
+            res = ReadParam(CMD_ID_V1.Z_FULL_SCALE, 0, MaxLod)
 
             If res = False Then
                 ResultBox.Text = "Z軸 最大荷重値 読み出しエラー"
                 Return False
             End If
             '   測定開始荷重
-            res = ReadParam(56, 0, StaLod)
+            res = ReadParam(CMD_ID_V1.Z_STA_LOD, 0, StaLod)
 
             If res = False Then
                 ResultBox.Text = "測定開始荷重 読み出しエラー"
                 Return False
             End If
             '   測定終了荷重
-            res = ReadParam(57, 0, EndLod)
+            res = ReadParam(CMD_ID_V1.Z_END_LOD, 0, EndLod)
 
             If res = False Then
                 ResultBox.Text = "測定終了荷重 読み出しエラー"
                 Return False
             End If
             '   Y軸最大応力
-            res = ReadParam(54, 0, YFullSc)
+            res = ReadParam(CMD_ID_V1.Y_FULL_SCALE, 0, YFullSc)
 
             If res = False Then
                 ResultBox.Text = "Y軸最大応力 読み出しエラー"
                 Return False
             End If
             '   Y軸 零A/D値
-            res = ReadParam(32, 0, Y_AdZero)
+            res = ReadParam(CMD_ID_V1.Y_CALIB_ZERO, 0, Y_AdZero)
             If res = False Then
                 ResultBox.Text = "Y軸 零A/D値 読み出しエラー"
                 Return False
             End If
             '   Y軸 フルA/D値 
-            res = ReadParam(33, 0, Y_AdFull)
+            res = ReadParam(CMD_ID_V1.Y_CALIB_FULL, 0, Y_AdFull)
 
             If res = False Then
                 ResultBox.Text = "Y軸 フルA/D値 読み出しエラー"
                 Return False
             End If
             '   Z軸 零A/D値
-            res = ReadParam(37, 0, Z_AdZero)
+            res = ReadParam(CMD_ID_V1.Z_CALIB_ZERO, 0, Z_AdZero)
 
             If res = False Then
                 ResultBox.Text = "Z軸 零A/D値 読み出しエラー"
                 Return False
             End If
             '   Z軸 フルA/D値 
-            res = ReadParam(38, 0, Z_AdFull)
+            res = ReadParam(CMD_ID_V1.Z_CALIB_FULL, 0, Z_AdFull)
 
             If res = False Then
                 ResultBox.Text = "Z軸 フルA/D値 読み出しエラー"
                 Return False
             End If
-            res = ReadParam(59, 0, tmp)
+            res = ReadParam(CMD_ID_V1.EL_COFF_VAL, 0, springConst)
             If res = False Then
                 ResultBox.Text = "ばね定数 読み出しエラー"
             End If
         Else
             '   センサー番号 Read 
-            res = ReadParam(31, 0, SenNum)
+            res = ReadParam(CMD_ID_V2.CUR_SENSOR, 0, SenNum)
 
             If res = False Then
                 ResultBox.Text = "センサ番号 読み出しエラー"
                 Return False
             End If
             '   測定モード Read 
-            res = ReadParam(30, 0, MeasMode)
+            res = ReadParam(CMD_ID_V2.MEAS_MODE, 0, MeasMode)
 
             If res = False Then
                 ResultBox.Text = "測定モード 読み出しエラー"
                 Return False
             End If
             '   Y軸移動距離 Read 
-            res = ReadParam(34, 0, YDist)
+            res = ReadParam(CMD_ID_V2.TEST_DIST, 0, YDist)
 
             If res = False Then
                 ResultBox.Text = "Y軸移動距離 読み出しエラー"
                 Return False
             End If
             '   HR補正定数[0:slop,1:offset] Read 
-            res = ReadParam(44, 0, HrCorr1)
+            res = ReadParam(CMD_ID_V2.HR_CORR1, 0, HrCorr1)
 
             If res = False Then
                 ResultBox.Text = "HR補正定数(傾き) 読み出しエラー"
                 Return False
             End If
-            res = ReadParam(45, 0, HrCorr2)
+            res = ReadParam(CMD_ID_V2.HR_CORR2, 0, HrCorr2)
 
             If res = False Then
                 ResultBox.Text = "HR補正定数(y切片) 読み出しエラー"
                 Return False
             End If
             '   サンプリング速度 Read 
-            res = ReadParam(35, 0, SmpSpd)
+            res = ReadParam(CMD_ID_V2.SAMP_SPEED, 0, SmpSpd)
 
             If res = False Then
                 ResultBox.Text = "サンプリング速度 読み出しエラー"
                 Return False
             End If
             '   Y軸 移動速度 Read 
-            res = ReadParam(36, 0, YSpd)
+            res = ReadParam(CMD_ID_V2.Y_AXIS_SPD, 0, YSpd)
 
             If res = False Then
                 ResultBox.Text = "Y軸 移動速度 読み出しエラー"
                 Return False
             End If
             '   Z軸 移動速度 Read 
-            res = ReadParam(37, 0, ZSpd)
+            res = ReadParam(CMD_ID_V2.Z_AXIS_SPD, 0, ZSpd)
 
             If res = False Then
                 ResultBox.Text = "Z軸 移動速度 読み出しエラー"
                 Return False
             End If
             '   Z軸 最大荷重値 
-            res = ReadParam(39, 0, MaxLod)
+            res = ReadParam(CMD_ID_V2.Z_FULL_SCALE, 0, MaxLod)
 
             If res = False Then
                 ResultBox.Text = "Z軸 最大荷重値 読み出しエラー"
                 Return False
             End If
             '   測定開始荷重
-            res = ReadParam(40, 0, StaLod)
+            res = ReadParam(CMD_ID_V2.Z_STA_LOD, 0, StaLod)
 
             If res = False Then
                 ResultBox.Text = "測定開始荷重 読み出しエラー"
                 Return False
             End If
             '   測定終了荷重
-            res = ReadParam(41, 0, EndLod)
+            res = ReadParam(CMD_ID_V2.Z_END_LOD, 0, EndLod)
 
             If res = False Then
                 ResultBox.Text = "測定終了荷重 読み出しエラー"
                 Return False
             End If
             '   Y軸最大応力
-            res = ReadParam(38, 0, YFullSc)
+            res = ReadParam(CMD_ID_V2.Y_FULL_SCALE, 0, YFullSc)
 
             If res = False Then
                 ResultBox.Text = "Y軸最大応力 読み出しエラー"
                 Return False
             End If
             '   Y軸 零A/D値
-            res = ReadParam(17, 0, Y_AdZero)
+            res = ReadParam(CMD_ID_V2.Y_CALIB_ZERO, 0, Y_AdZero)
             If res = False Then
                 ResultBox.Text = "Y軸 零A/D値 読み出しエラー"
                 Return False
             End If
             '   Y軸 フルA/D値 
-            res = ReadParam(18, 0, Y_AdFull)
+            res = ReadParam(CMD_ID_V2.Y_CALIB_FULL, 0, Y_AdFull)
 
             If res = False Then
                 ResultBox.Text = "Y軸 フルA/D値 読み出しエラー"
                 Return False
             End If
             '   Z軸 零A/D値
-            res = ReadParam(22, 0, Z_AdZero)
+            res = ReadParam(CMD_ID_V2.Z_CALIB_ZERO, 0, Z_AdZero)
 
             If res = False Then
                 ResultBox.Text = "Z軸 零A/D値 読み出しエラー"
                 Return False
             End If
             '   Z軸 フルA/D値 
-            res = ReadParam(23, 0, Z_AdFull)
+            res = ReadParam(CMD_ID_V2.Z_CALIB_FULL, 0, Z_AdFull)
 
             If res = False Then
                 ResultBox.Text = "Z軸 フルA/D値 読み出しエラー"
                 Return False
             End If
             'センサのシリアル番号
-            res = ReadParam(54, 0, SensorSerial)
+            res = ReadParam(CMD_ID_V2.SEN_SERIAL, 0, SensorSerial)
 
             If res = False Then
                 ResultBox.Text = "センサのシリアル番号 読み出しエラー"
@@ -258,33 +257,33 @@ Partial Public Class MainForm
                 SensorSerial = 0
             End If
             'ばね定数
-            res = ReadParam(43, 0, tmp)
+            res = ReadParam(CMD_ID_V2.EL_COFF_VAL, 0, springConst)
             If res = False Then
                 ResultBox.Text = "ばね定数 読み出しエラー"
             End If
         End If
 
         'システムID
-        res = ReadParam(0, 0, DevType)
+        res = ReadParam(CMD_ID.SYSTEM, 0, DevType)
         If res = False Then
             ResultBox.Text = "システムID 読み出しエラー"
             Return False
         End If
         'ROMヴァージョン
-        res = ReadParam(1, 0, RomVer)
+        res = ReadParam(CMD_ID.VERSION, 0, RomVer)
 
         If res = False Then
             ResultBox.Text = "ROMヴァージョン 読み出しエラー"
             Return False
         End If
         'ROMリリース日
-        res = ReadParam(2, 0, RomRelease)
+        res = ReadParam(CMD_ID.REL_DATE, 0, RomRelease)
         If res = False Then
             ResultBox.Text = "ROMリリース日 読み出しエラー"
             Return False
         End If
         'シリアル番号
-        res = ReadParam(4, 0, Serial)
+        res = ReadParam(CMD_ID.SERIAL, 0, Serial)
 
         If res = False Then
             ResultBox.Text = "シリアル番号 読み出しエラー"
@@ -310,24 +309,19 @@ Partial Public Class MainForm
     Public Function ReadParam(ByVal ParamID As Integer, ByVal SubAddr As Integer, ByRef Param As Integer) As Boolean
         Dim Status As Integer
         Dim RcvSubAddr As Integer
-        Dim tmp As Boolean
 
         RcvSubAddr = -1
         ' Sends the read again until the reply's sub-address matches ParamID, so replies for other
         ' IDs are thrown away.
         Do Until ParamID = RcvSubAddr
             Status = UsbComm.SendReadCommand(ParamID, SubAddr)
-            ' Status 0 and 1 are both taken as a sent command. Any other value shows the error and
-            ' the read fails.
-            If Status <> 0 And Status <> 1 Then
+            ' Normal and Collision are both taken as a sent command. Any other value shows the error
+            ' and the read fails.
+            If Status <> UsbCommandInfo.CommandError.Normal And Status <> UsbCommandInfo.CommandError.Collision Then
                 ResultBox.Text = "コマンド 書き込みエラー"
                 Return False
             Else
-                tmp = False
-                Status = 1
-                If tmp = False Or Status <> 0 Then
-                    tmp = UsbComm.ReceiveCommandReply(Status, Param, RcvSubAddr)
-                End If
+                UsbComm.ReceiveCommandReply(Status, Param, RcvSubAddr)
             End If
         Loop
         Debug.Write(ParamID)
@@ -340,14 +334,9 @@ Partial Public Class MainForm
     Private Sub MeasTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MeasTimer.Tick
         ' A/D変換データの読み込み処理 
         On Error Resume Next
-        Static cnt1 As Integer = 0
-        Static cnt2 As Integer = 0
         Dim buf() As Byte
         Dim dataLen As Integer
         Dim pos As Integer
-        Dim n As Integer = 0
-        Dim yData(0) As Double
-        Dim xData(0) As Double
         Dim hr As Short
         Dim k As Integer
 
@@ -365,7 +354,7 @@ Partial Public Class MainForm
             If buf IsNot Nothing Then
                 ' The count in bytes 6 and 7 is big-endian and counts 4-byte words, not samples.
                 ' For example, bytes 0 and 7 give 7 words.
-                dataLen = buf(6) * HEADER_LEN + buf(7)
+                dataLen = buf(6) * &H100 + buf(7)
                 Debug.WriteLine(dataLen)
                 Application.DoEvents()
                 ' A sample is three words, so a multiple of three means samples only. Otherwise
@@ -375,15 +364,15 @@ Partial Public Class MainForm
                 Else
                     ' A status byte of 128 ends the measurement. A status byte of 64 also ends it
                     ' and carries the HR value.
-                    If buf(8 + (dataLen - 1) * 4) = BLOCK_LEN Then
+                    If buf(8 + (dataLen - 1) * 4) = &H80 Then
                         MeasEnd = True
                     ElseIf buf(8 + (dataLen - 1) * 4) = 64 Then
                         ' These are 16-bit signed values, high byte first. A high byte of 128 or
                         ' more is taken as negative: FF 38 gives (255-256)*256+56 = -200.
-                        If buf(8 + (dataLen - 1) * 4 + 2) >= BLOCK_LEN Then
-                            hr = CShort((buf(8 + (dataLen - 1) * 4 + 2) - HEADER_LEN) * HEADER_LEN + buf(8 + (dataLen - 1) * 4 + 3))
+                        If buf(8 + (dataLen - 1) * 4 + 2) >= &H80 Then
+                            hr = CShort((buf(8 + (dataLen - 1) * 4 + 2) - &H100) * &H100 + buf(8 + (dataLen - 1) * 4 + 3))
                         Else
-                            hr = CShort(buf(8 + (dataLen - 1) * 4 + 2) * HEADER_LEN + buf(8 + (dataLen - 1) * 4 + 3))
+                            hr = CShort(buf(8 + (dataLen - 1) * 4 + 2) * &H100 + buf(8 + (dataLen - 1) * 4 + 3))
                         End If
                         ' The HR value is sent in hundredths, so a raw 250 becomes 2.5.
                         HrVal = hr / 100
@@ -396,20 +385,20 @@ Partial Public Class MainForm
                         ' Samples start at byte 8 and take 12 bytes each. Z, Y and AE are in bytes
                         ' 2-3, 6-7 and 10-11 of the sample.
                         pos = 8 + 12 * k
-                        If buf(pos + 2) >= BLOCK_LEN Then
-                            PublicModule.z(0)(DataPoint + k) = CShort((buf(pos + 2) - HEADER_LEN) * HEADER_LEN + buf(pos + 3))
+                        If buf(pos + 2) >= &H80 Then
+                            PublicModule.z(0)(DataPoint + k) = CShort((buf(pos + 2) - &H100) * &H100 + buf(pos + 3))
                         Else
-                            PublicModule.z(0)(DataPoint + k) = CShort(buf(pos + 2) * HEADER_LEN + buf(pos + 3))
+                            PublicModule.z(0)(DataPoint + k) = CShort(buf(pos + 2) * &H100 + buf(pos + 3))
                         End If
-                        If buf(pos + 6) >= BLOCK_LEN Then
-                            PublicModule.y(0)(DataPoint + k) = CShort((buf(pos + 6) - HEADER_LEN) * HEADER_LEN + buf(pos + 7))
+                        If buf(pos + 6) >= &H80 Then
+                            PublicModule.y(0)(DataPoint + k) = CShort((buf(pos + 6) - &H100) * &H100 + buf(pos + 7))
                         Else
-                            PublicModule.y(0)(DataPoint + k) = CShort(buf(pos + 6) * HEADER_LEN + buf(pos + 7))
+                            PublicModule.y(0)(DataPoint + k) = CShort(buf(pos + 6) * &H100 + buf(pos + 7))
                         End If
-                        If buf(pos + 10) >= BLOCK_LEN Then
-                            PublicModule.ae(0)(DataPoint + k) = CShort((buf(pos + 10) - HEADER_LEN) * HEADER_LEN + buf(pos + 11))
+                        If buf(pos + 10) >= &H80 Then
+                            PublicModule.ae(0)(DataPoint + k) = CShort((buf(pos + 10) - &H100) * &H100 + buf(pos + 11))
                         Else
-                            PublicModule.ae(0)(DataPoint + k) = CShort(buf(pos + 10) * HEADER_LEN + buf(pos + 11))
+                            PublicModule.ae(0)(DataPoint + k) = CShort(buf(pos + 10) * &H100 + buf(pos + 11))
                         End If
                     Next
                     ' DataPoint is the write index shared by z, y and ae, and ParamSave writes it
@@ -433,7 +422,7 @@ Partial Public Class MainForm
             For i = 0 To 4
                 ' Cursor positions are saved only for checked files that are DRANEBEX-1000 data and
                 ' have a nonzero cursor X.
-                If DFileChkBox(i).Checked = True And IsVALRINIX(i) = True And CursorPosX(i) <> 0 Then SaveCstPos(CObj(i))
+                If DFileChkBox(i).Checked = True And IsVALRINIX(i) = True And CursorPosX(i) <> 0 Then SaveCstPos(i)
             Next
         End If
         End
@@ -459,17 +448,17 @@ Partial Public Class MainForm
         ResultBox.Text = ""
         ' The stop command ID depends on CmdMap, the same as the reads. It is sent again until
         ' ParamWrite returns 0, at most three times more.
-        If CmdMap = 1 Then
-            res = ParamWrite(&H50, 0)
+        If CmdMap = Cmd.Inf Then
+            res = ParamWrite(CMD_ID_V1.MEAS_START, MEAS_STOP)
             Do Until res = 0 Or i = 3
-                res = ParamWrite(&H50, 0)
+                res = ParamWrite(CMD_ID_V1.MEAS_START, MEAS_STOP)
                 ResultBox.Text = "測定停止エラー"
                 i = i + 1
             Loop
         Else
-            res = ParamWrite(&H32, 0)
+            res = ParamWrite(CMD_ID_V2.MEAS_START, MEAS_STOP)
             Do Until res = 0 Or i = 3
-                res = ParamWrite(&H32, 0)
+                res = ParamWrite(CMD_ID_V2.MEAS_START, MEAS_STOP)
                 ResultBox.Text = "測定停止エラー"
                 i = i + 1
             Loop
@@ -486,23 +475,20 @@ Partial Public Class MainForm
     ''' followed by binary fields and 70 comment characters.
     ''' </summary>
     Private Sub ParamSave(ByVal w As System.IO.BinaryWriter)
-        Dim Dist2() As Short = {320, 160, 80, 40, 20, 10}
-        Dim Dist3() As Short = {15, 30, 60, 120, 240, 480}
-        Dim DevName(8) As Char
+        Dim FileVersion(8) As Char
         Dim unit(8) As Char
         Dim DeviceName(16) As Char
-        Dim selectm(16) As Char
         Dim Comment(80) As Char
-        Dim Hras As Short
+        Dim measCount As Short
         Dim s As String
         Dim ssdist As Double
         Dim i As Integer
-        Dim yadff As Integer
+        Dim adSpan As Integer
 
         s = "1.01    "
         ' Each text field is padded with spaces to its full width, so the fields after it keep
         ' their offsets.
-        s.CopyTo(0, DevName, 0, 8)
+        s.CopyTo(0, FileVersion, 0, 8)
         s = "kgf     "
         s.CopyTo(0, unit, 0, 8)
         s = "DRANEBEX-1000        "
@@ -517,7 +503,7 @@ Partial Public Class MainForm
         s.CopyTo(0, Comment, 32, 32)
         s.CopyTo(0, Comment, 64, 16)
 
-        w.Write(DevName, 0, 8)
+        w.Write(FileVersion, 0, 8)
         w.Write(unit, 0, 8)
         w.Write(DeviceName, 0, 16)
         w.Write(tDate, 0, 16)
@@ -534,8 +520,8 @@ Partial Public Class MainForm
         w.Write(SmpSpd)
         w.Write(YFullSc)
         ' Written as the A/D span, full minus zero, in a 4-byte Integer.
-        yadff = Y_AdFull - Y_AdZero
-        w.Write(yadff)
+        adSpan = Y_AdFull - Y_AdZero
+        w.Write(adSpan)
         ' YSpd is in hundredths. The Double written is the speed in whole units.
         ssdist = YSpd / 100
         w.Write(ssdist)
@@ -560,11 +546,11 @@ Partial Public Class MainForm
         w.Write(ssdist)
         ssdist = EndLod / 100
         w.Write(ssdist)
-        yadff = Z_AdFull - Z_AdZero
-        w.Write(yadff)
-        ' Always written as 1, as a 2-byte Short.
-        Hras = 1
-        w.Write(Hras)
+        adSpan = Z_AdFull - Z_AdZero
+        w.Write(adSpan)
+        ' The measurement count, always 1, as a 2-byte Short.
+        measCount = 1
+        w.Write(measCount)
         w.Write(DataPoint)
         ' Only 70 of the 80 comment characters are written.
         w.Write(Comment, 0, 70)
@@ -575,17 +561,17 @@ Partial Public Class MainForm
         Dim chk As Integer
 
         ResultBox.Text = ""
-        If CmdMap = 1 Then
-            res = ReadParam(61, 0, chk)
+        If CmdMap = Cmd.Inf Then
+            res = ReadParam(CMD_ID_V1.SEN_CHECK, 0, chk)
         Else
-            res = ReadParam(47, 0, chk)
+            res = ReadParam(CMD_ID_V2.SEN_CHECK, 0, chk)
         End If
         If res = False Then
             ResultBox.Text = "センサチェックエラー"
             Return (False)
         End If
-        ' The sensor counts as connected only when the device returns exactly 1.
-        If chk = 1 Then
+        ' The sensor counts as connected only when the device reports it found.
+        If chk = SENSOR_CHECK.FOUND Then
             Return (True)
         End If
         Return (False)
@@ -620,8 +606,7 @@ Partial Public Class MainForm
         Loop
 
         ' The measurement runs only when psetdlg_res is True after the dialog closes.
-        If psetdlg_res = False Then
-        Else
+        If psetdlg_res Then
             ExecMeas()
         End If
     End Sub

@@ -9,8 +9,8 @@ Partial Public Class MainForm
 
     ''' <summary>
     ''' Runs one measurement. It asks for the output file, sizes the sample buffers, starts the
-    ''' device, redraws the graph until MeasEnd is set, and reports why the run ended. Outside mode
-    ''' 1 it then writes the data file and loads the result into slot 0.
+    ''' device, redraws the graph until MeasEnd is set, and reports why the run ended. Outside
+    ''' hardness mode it then writes the data file and loads the result into slot 0.
     ''' </summary>
     Private Sub ExecMeas()
         Dim fpath As String
@@ -22,7 +22,7 @@ Partial Public Class MainForm
         Dim res As Integer
         Dim msg As String
         Dim flag As Boolean
-        Dim Val As Short
+        Dim remainder As Short
         Dim dn As Integer
         Dim writer As System.IO.BinaryWriter
         Dim loadvalue As Integer
@@ -46,7 +46,7 @@ Partial Public Class MainForm
         End If
 
         ' open save file
-        If (MeasMode <> 1) Then
+        If (MeasMode <> HR) Then
             ' read DRANEBEX-1000 config
             fpath = System.Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData)
             If Not My.Computer.FileSystem.FileExists(fpath + "\valrinix.cfg") Then
@@ -87,8 +87,6 @@ Partial Public Class MainForm
             ' Buffers get 20% headroom over the expected count and are capped at 1440000. ReDim
             ' takes an upper bound, so each array holds one more element than the number given.
             If dnum * 1.2 < 1440000 Then
-                ' Each ReDim creates a new array, so y, z and ae never share storage even though
-                ' they pass through the same variable.
                 ReDim buf(CInt(dnum * 1.2))
                 y(0) = buf
                 ReDim buf(CInt(dnum * 1.2))
@@ -140,15 +138,15 @@ Partial Public Class MainForm
 
         ' CmdMap selects one of two parameter numberings. Every ParamWrite/ReadParam pair in this
         ' file switches on it, and both numbers must be kept in step.
-        If CmdMap = 1 Then
-            res = ParamWrite(80, 1)
+        If CmdMap = Cmd.Inf Then
+            res = ParamWrite(CMD_ID_V1.MEAS_START, MEAS_START)
         Else
-            res = ParamWrite(50, 1)
+            res = ParamWrite(CMD_ID_V2.MEAS_START, MEAS_START)
         End If
         If (res <> 0) Then
-            ' Code 34 is reported separately as a sensor detection error. Every other nonzero code
-            ' counts as a start failure.
-            If res = 34 Then
+            ' A missing sensor is reported separately as a sensor detection error. Every other
+            ' nonzero code counts as a start failure.
+            If res = CMD_ERR.ANS_ID_SENSOR_NOT_DETECT Then
                 ResultBox.Text = "センサ検出エラー"
             Else
                 ResultBox.Text = "測定開始エラー"
@@ -179,20 +177,20 @@ Partial Public Class MainForm
         Debug.Write(DataPoint)
         Debug.WriteLine(" MeasEnd")
 
-        If (MeasMode = 1) Then
+        If (MeasMode = HR) Then
             ResultBox.Text = "HR Value = " & HrVal.ToString()
         End If
 
 
-        If CmdMap = 1 Then
-            loadflag = ReadParam(85, 0, option_param)
+        If CmdMap = Cmd.Inf Then
+            loadflag = ReadParam(CMD_ID_V1.MEAS_END_FLAG, 0, option_param)
         Else
-            loadflag = ReadParam(51, 0, option_param)
+            loadflag = ReadParam(CMD_ID_V2.MEAS_END_FLAG, 0, option_param)
         End If
         If Not loadflag Then
             ResultBox.Text = "測定終了要因 読み出しエラー"
         Else
-            If MeasMode <> 1 Then
+            If MeasMode <> HR Then
                 msg = ""
                 ' End-cause bits are tested in this order, and only the first set bit is reported.
                 ' If none is set, ResultBox is cleared.
@@ -217,10 +215,10 @@ Partial Public Class MainForm
             End If
         End If
 
-        If CmdMap = 1 Then
-            loadflag = ReadParam(35, 0, loadvalue)
+        If CmdMap = Cmd.Inf Then
+            loadflag = ReadParam(CMD_ID_V1.CHK_Z_AD, 0, loadvalue)
         Else
-            loadflag = ReadParam(20, 0, loadvalue)
+            loadflag = ReadParam(CMD_ID_V2.CHK_Z_AD, 0, loadvalue)
         End If
         ' A failed load read overwrites the end-cause message shown above.
         If Not loadflag Then
@@ -231,7 +229,7 @@ Partial Public Class MainForm
         StopBtn.Enabled = False
 
         ' write parameters into meas datafile
-        If (MeasMode <> 1) And (DataPoint <> 0) Then
+        If (MeasMode <> HR) And (DataPoint <> 0) Then
 
             ' register data write
             fs = New System.IO.FileStream(Fname, IO.FileMode.OpenOrCreate, IO.FileAccess.ReadWrite, IO.FileShare.ReadWrite)
@@ -241,9 +239,9 @@ Partial Public Class MainForm
             ParamSave(writer)
 
             ' write the total number of registers 
-            Val = DataPoint Mod 64
+            remainder = DataPoint Mod 64
             dp = DataPoint \ 64
-            If Val <> 0 Then
+            If remainder <> 0 Then
                 dp = dp + 1
             End If
             dn = dp * 64
@@ -259,16 +257,15 @@ Partial Public Class MainForm
             ' After the parameter block, the file holds all dn y values, then all z values, then
             ' all ae values, each as Int16.
             For ii = 0 To dn - 1
-                writer.Write(CType(y(0)(ii), Int16))
+                writer.Write(y(0)(ii))
             Next ii
             For ii = 0 To dn - 1
-                writer.Write(CType(z(0)(ii), Int16))
+                writer.Write(z(0)(ii))
             Next ii
             For ii = 0 To dn - 1
-                writer.Write(CType(ae(0)(ii), Int16))
+                writer.Write(ae(0)(ii))
             Next ii
 
-            ' Closing the BinaryWriter also closes fs. The second Close has no further effect.
             writer.Close()
             fs.Close()
 
@@ -320,21 +317,21 @@ Partial Public Class MainForm
             YFullCnt(0) = CShort(Y_AdFull - Y_AdZero)
             ' Speed and loads are kept in hundredths. For example, a StaLod of 150 is stored as
             ' 1.5.
-            YSpeed(0) = CDbl(YSpd / 100)
-            Distance(0) = CDbl(YDist)
-            ZFullScale(0) = CDbl(MaxLod)
-            ZStartLoad(0) = CDbl(StaLod / 100)
-            ' In mode 2 the end load equals the start load.
-            If MeasMode = 2 Then
+            YSpeed(0) = YSpd / 100
+            Distance(0) = YDist
+            ZFullScale(0) = MaxLod
+            ZStartLoad(0) = StaLod / 100
+            ' In constant-load mode the end load equals the start load.
+            If MeasMode = CONST_MODE Then
                 ZEndLoad(0) = ZStartLoad(0)
             Else
-                ZEndLoad(0) = CDbl(EndLod / 100)
+                ZEndLoad(0) = EndLod / 100
             End If
             ZFullCnt(0) = CShort(Z_AdFull - Z_AdZero)
             MeasTimes(0) = 1
 
             ' Stores the real point count, not the padded dn written to the file.
-            NumPoints(0) = CInt(DataPoint)
+            NumPoints(0) = DataPoint
             DatMaxX(0) = Distance(0)
 
             ' dranebex-1000ファイル名の最後の\を探して、その後の位置から文字列を代入する
@@ -431,13 +428,13 @@ Partial Public Class MainForm
         End While
 
         If (ElDialogVal = 1) Then
-            If CmdMap = 1 Then
-                res = ParamWrite(58, 0)
+            If CmdMap = Cmd.Inf Then
+                res = ParamWrite(CMD_ID_V1.EL_COFF_MEAS, 0)
             Else
-                res = ParamWrite(42, 0)
+                res = ParamWrite(CMD_ID_V2.EL_COFF_MEAS, 0)
             End If
             If (res <> 0) Then
-                If res = 34 Then
+                If res = CMD_ERR.ANS_ID_SENSOR_NOT_DETECT Then
                     ResultBox.Text = "センサ検出エラー"
                 Else
                     ResultBox.Text = "ばね定数測定開始エラー"
@@ -449,10 +446,10 @@ Partial Public Class MainForm
             ' Polls once a second until the status parameter reads 0, and stops at a failed status
             ' read. The load value read on each pass only goes to debug output.
             While (execFlg)
-                If (CmdMap = 1) Then
-                    loadflag = ReadParam(58, 0, loadvalue)
+                If (CmdMap = Cmd.Inf) Then
+                    loadflag = ReadParam(CMD_ID_V1.EL_COFF_MEAS, 0, loadvalue)
                 Else
-                    loadflag = ReadParam(42, 0, loadvalue)
+                    loadflag = ReadParam(CMD_ID_V2.EL_COFF_MEAS, 0, loadvalue)
                 End If
                 If (Not loadflag) Then
                     ResultBox.Text = "ばね定数測定問合せエラー"
@@ -461,10 +458,10 @@ Partial Public Class MainForm
                 If (loadvalue = 0) Then
                     execFlg = False
                 End If
-                If (CmdMap = 1) Then
-                    loadflag = ReadParam(35, 0, loadvalue)
+                If (CmdMap = Cmd.Inf) Then
+                    loadflag = ReadParam(CMD_ID_V1.CHK_Z_AD, 0, loadvalue)
                 Else
-                    loadflag = ReadParam(20, 0, loadvalue)
+                    loadflag = ReadParam(CMD_ID_V2.CHK_Z_AD, 0, loadvalue)
                 End If
                 If loadflag Then
                     Debug.WriteLine(loadvalue)
@@ -473,10 +470,10 @@ Partial Public Class MainForm
                 Application.DoEvents()
             End While
 
-            If (CmdMap = 1) Then
-                loadflag = ReadParam(59, 0, loadvalue)
+            If (CmdMap = Cmd.Inf) Then
+                loadflag = ReadParam(CMD_ID_V1.EL_COFF_VAL, 0, loadvalue)
             Else
-                loadflag = ReadParam(43, 0, loadvalue)
+                loadflag = ReadParam(CMD_ID_V2.EL_COFF_VAL, 0, loadvalue)
             End If
 
             If Not loadflag Then
@@ -494,7 +491,7 @@ Partial Public Class MainForm
         Dim flg As Boolean
         Dim k As Integer
 
-        If UsbComm.driverInfo.Status = 2 Then Exit Sub
+        If UsbComm.driverInfo.Status = UsbDriverInfo.DriverState.Opened Then Exit Sub
         flg = UsbComm.DriverInit()
         If Not flg Then
             ResultBox.Text = "USBデバイス初期化エラー"
@@ -553,10 +550,9 @@ Partial Public Class MainForm
         Dim fs As System.IO.FileStream
         Dim reader As System.IO.BinaryReader
         Dim flag As Boolean
-        Dim zero_xpos As Short
-        Dim name(8) As Byte
-        Dim rdbuf(8) As Byte
-        Dim val2(16) As Byte
+        Dim sepPos As Short
+        Dim version() As Byte
+        Dim typeTag() As Byte
         Dim fselres As DialogResult
         Dim measNo As Short
 
@@ -622,21 +618,21 @@ Partial Public Class MainForm
         reader = New System.IO.BinaryReader(fs)
 
         ' read head for file type indicator
-        name = reader.ReadBytes(8)
+        version = reader.ReadBytes(8)
 
         ' The header is 8 version bytes, 8 bytes that are not used here, then a 16-byte type tag.
-        rdbuf = reader.ReadBytes(8)
+        reader.ReadBytes(8)
 
         ' DRANEBEX-101/DRANEBEX-1000 binary check
-        val2 = reader.ReadBytes(16)
-        If System.Text.Encoding.ASCII.GetString(val2, 0, 13) = "DRANEBEX-101 " Then
+        typeTag = reader.ReadBytes(16)
+        If System.Text.Encoding.ASCII.GetString(typeTag, 0, 13) = "DRANEBEX-101 " Then
 
 
             IsVALRINIX(no) = False
             ReadHead101(reader, no)
             ' A DRANEBEX-101 file can hold several measurements. The user picks one, numbered from 1.
             If MeasTimes(no) > 1 Then
-                SelectMeasNoDlg.NumericUpDown1.Maximum = CDec((MeasTimes(no)))
+                SelectMeasNoDlg.NumericUpDown1.Maximum = MeasTimes(no)
                 SelectMeasNoDlg.ShowDialog()
                 measNo = CShort(SelectMeasNoDlg.NumericUpDown1.Value)
                 If SelectMeasNoDlg.DialogResult = Windows.Forms.DialogResult.Cancel Then
@@ -652,19 +648,19 @@ Partial Public Class MainForm
             flag = ReadData101(fs, reader, no, measNo, finfo.Length)
 
 
-        ElseIf System.Text.Encoding.ASCII.GetString(val2, 0, 13) = "DRANEBEX-1000" Then
+        ElseIf System.Text.Encoding.ASCII.GetString(typeTag, 0, 13) = "DRANEBEX-1000" Then
 
             IsVALRINIX(no) = True
             ' Only version "1.01" DRANEBEX-1000 files are read. Any other version returns without a
             ' message.
-            If Not (name(0) = Asc("1") And
-                name(1) = Asc(".") And
-                name(2) = Asc("0") And
-                name(3) = Asc("1") And
-                name(4) = Asc(" ") And
-                name(5) = Asc(" ") And
-                name(6) = Asc(" ") And
-                name(7) = Asc(" ")) Then
+            If Not (version(0) = Asc("1") And
+                version(1) = Asc(".") And
+                version(2) = Asc("0") And
+                version(3) = Asc("1") And
+                version(4) = Asc(" ") And
+                version(5) = Asc(" ") And
+                version(6) = Asc(" ") And
+                version(7) = Asc(" ")) Then
                 reader.Close()
                 fs.Close()
                 Exit Sub
@@ -693,8 +689,8 @@ Partial Public Class MainForm
         ' binary file read completion
         FileReadFlag(no) = True
         DFileChkBox(no).Enabled = True
-        zero_xpos = CShort(FileName(no).LastIndexOf("\"))
-        DFileTxtBox(no).Text = FileName(no).Substring(zero_xpos + 1)
+        sepPos = CShort(FileName(no).LastIndexOf("\"))
+        DFileTxtBox(no).Text = FileName(no).Substring(sepPos + 1)
         YSpdTxtBox(no).Text = YSpeed(no).ToString()
         YDstTxtBox(no).Text = Distance(no).ToString()
         StaLodTxtBox(no).Text = ZStartLoad(no).ToString()

@@ -9,7 +9,7 @@ Partial Public Class MainForm
 		' ヘッダー部取得
 		Dim buf(15) As Byte
 		Dim high As Short
-		Dim high_point As Short
+		Dim decimals As Short
 		ResultBox.Text = "ファイルはCSR-101のデータです"
 		' サンプル日時，時刻取得
 		DateStr(index) = r.ReadBytes(16)
@@ -18,9 +18,9 @@ Partial Public Class MainForm
 		buf = r.ReadBytes(16)
 		' Neither an 'N' in byte 0 nor a 'C' in byte 1 leaves AMeasMode(index) unchanged.
 		If buf(0) = &H4EI Then	'N(I)
-			AMeasMode(index) = 0
+			AMeasMode(index) = NORMAL
 		ElseIf buf(1) = &H43I Then	'C(I)
-			AMeasMode(index) = 2
+			AMeasMode(index) = CONST_MODE
 		End If
 		' Y方向最大測定値 [N] (0.1N)
 		buf = r.ReadBytes(16)
@@ -35,45 +35,45 @@ Partial Public Class MainForm
 		' Z方向最大測定値 [kN] (0.01kN)
 		buf = r.ReadBytes(16)
 		ZEndLoad(index) = 0.0#
-		high_point = -1
+		decimals = -1
 		For high = 0 To 15
 			If &H30I <= buf(high) And buf(high) <= &H39I Then
 				ZEndLoad(index) = ZEndLoad(index) * 10.0#
 				ZEndLoad(index) = ZEndLoad(index) + (buf(high) - &H30I)
-				' high_point stays -1 until a '.' appears and then counts the digits after it.
-				' "12.34" builds 1234 with high_point 2, giving 12.34. Other characters, including
+				' decimals stays -1 until a '.' appears and then counts the digits after it.
+				' "12.34" builds 1234 with decimals 2, giving 12.34. Other characters, including
 				' any sign, are skipped.
-				If 0 <= high_point Then
-					high_point = high_point + 1
+				If 0 <= decimals Then
+					decimals = decimals + 1
 				End If
 			End If
 			If buf(high) = &H2EI Then	'.(I)
-				high_point = 0
+				decimals = 0
 			End If
 		Next high
-		If 0 < high_point Then
-			For high = 1 To high_point
+		If 0 < decimals Then
+			For high = 1 To decimals
 				ZEndLoad(index) = ZEndLoad(index) / 10.0#
 			Next high
 		End If
 		' Y方向最大測定速度 [mm/s]
 		buf = r.ReadBytes(16)
 		YSpeed(index) = 0.0#
-		high_point = -1
+		decimals = -1
 		For high = 0 To 15
 			If &H30I <= buf(high) And buf(high) <= &H39I Then
 				YSpeed(index) = YSpeed(index) * 10.0#
 				YSpeed(index) = YSpeed(index) + (buf(high) - &H30I)
-				If 0 <= high_point Then
-					high_point = high_point + 1
+				If 0 <= decimals Then
+					decimals = decimals + 1
 				End If
 			End If
 			If buf(high) = &H2EI Then
-				high_point = 0
+				decimals = 0
 			End If
 		Next high
-		If 0 < high_point Then
-			For high = 1 To high_point
+		If 0 < decimals Then
+			For high = 1 To decimals
 				YSpeed(index) = YSpeed(index) / 10.0#
 			Next high
 		End If
@@ -84,21 +84,21 @@ Partial Public Class MainForm
 		' Z方向測定限界荷重 [kN] (0.01kN)
 		buf = r.ReadBytes(16)
 		ZStartLoad(index) = 0.0#
-		high_point = -1
+		decimals = -1
 		For high = 0 To 15
 			If &H30I <= buf(high) And buf(high) <= &H39I Then
 				ZStartLoad(index) = ZStartLoad(index) * 10.0#
 				ZStartLoad(index) = ZStartLoad(index) + (buf(high) - &H30I)
-				If 0 <= high_point Then
-					high_point = high_point + 1
+				If 0 <= decimals Then
+					decimals = decimals + 1
 				End If
 			End If
 			If buf(high) = &H2EI Then
-				high_point = 0
+				decimals = 0
 			End If
 		Next high
-		If 0 < high_point Then
-			For high = 1 To high_point
+		If 0 < decimals Then
+			For high = 1 To decimals
 				ZStartLoad(index) = ZStartLoad(index) / 10.0#
 			Next high
 		End If
@@ -114,21 +114,21 @@ Partial Public Class MainForm
 		' Z方向測定限界速度 [mm/s]
 		buf = r.ReadBytes(16)
 		ZSpeed(index) = 0.0#
-		high_point = -1
+		decimals = -1
 		For high = 0 To 15
 			If &H30I <= buf(high) And buf(high) <= &H39I Then
 				ZSpeed(index) = ZSpeed(index) * 10.0#
 				ZSpeed(index) = ZSpeed(index) + (buf(high) - &H30I)
-				If 0 <= high_point Then
-					high_point = high_point + 1
+				If 0 <= decimals Then
+					decimals = decimals + 1
 				End If
 			End If
 			If buf(high) = &H2EI Then
-				high_point = 0
+				decimals = 0
 			End If
 		Next high
-		If 0 < high_point Then
-			For high = 1 To high_point
+		If 0 < decimals Then
+			For high = 1 To decimals
 				ZSpeed(index) = ZSpeed(index) / 10.0#
 			Next high
 		End If
@@ -206,8 +206,8 @@ Partial Public Class MainForm
 		' X方向データ最大値
 		DatMaxX(index) = Distance(index)
 		' モード
-		If AMeasMode(index) = 2 Then
-			' In mode 2 the end load is set equal to the start load.
+		If AMeasMode(index) = CONST_MODE Then
+			' In constant-load mode the end load is set equal to the start load.
 			ZEndLoad(index) = ZStartLoad(index)
 		End If
 	End Sub
@@ -226,21 +226,21 @@ Partial Public Class MainForm
 		' measNum is 1-based. Each earlier record is 32 header bytes plus valueNum blocks, and its
 		' block count sits at byte 30 of that header.
 		For i As Short = 1 To CShort(measNum - 1)
-			fs.Seek(CLng(offset + 30), SeekOrigin.Begin)
+			fs.Seek(offset + 30, SeekOrigin.Begin)
 			valueNum = r.ReadInt16()
 			offset = offset + (32 + (valueNum * BLOCK_LEN))
 			If length < offset Then
 				Return False
 			End If
 		Next i
-		fs.Seek(CLng(offset + 30), SeekOrigin.Begin)
+		fs.Seek(offset + 30, SeekOrigin.Begin)
 		valueNum = r.ReadInt16()
 		' The whole selected record must fit in the file before any point is read.
 		If length < (offset + 32) + (valueNum * BLOCK_LEN) Then
 			Return False
 		End If
 		' データ点数読み出し
-		pointNum = CShort(CDbl(valueNum * BLOCK_LEN / 2) / 3)
+		pointNum = CShort(valueNum * BLOCK_LEN / 2 / 3)
 		NumPoints(index) = pointNum
 		' データ用配列確保
 		y(index) = New Short(pointNum) {}
@@ -260,7 +260,7 @@ Partial Public Class MainForm
 		'
 		' Wsxデータの測定長さ[mm]を求める
 		'
-		d = CDbl(NumPoints(index) * YSpeed(index) / SampSpeed(SampleSpeed(index) - 1))
+		d = NumPoints(index) * YSpeed(index) / SampSpeed(SampleSpeed(index) - 1)
 		If d <> Int(d) Then
 			Distance(index) = CInt(Int(d) + 1)
 		Else
@@ -275,7 +275,7 @@ Partial Public Class MainForm
 	'
 	' データ部読み込み (DRANEBEX-1000)
 	'
-	Private Function ReadData1000(ByVal fs As FileStream, ByVal r As BinaryReader, ByVal index As Short, ByVal len As Integer) As Boolean
+	Private Function ReadData1000(ByVal fs As FileStream, ByVal r As BinaryReader, ByVal index As Short, ByVal fileLength As Integer) As Boolean
 		' データ部取得
 		Dim x As Integer
 		Dim i As Integer
@@ -290,7 +290,7 @@ Partial Public Class MainForm
 		End If
 		blocklen = x * BLOCK_LEN
 		length = (blocklen * 3) + HEADER_LEN
-		If len < length Then
+		If fileLength < length Then
 			Return False
 		End If
 		' データ用配列確保
@@ -299,18 +299,18 @@ Partial Public Class MainForm
 		z(index) = New Short(i) {}
 		ae(index) = New Short(i) {}
 		' ファイルポインタをセットする
-		fs.Seek(256, SeekOrigin.Begin)
+		fs.Seek(HEADER_LEN, SeekOrigin.Begin)
 		' y(index)読み出し
 		For blocknum = 0 To i - 1
 			y(index)(blocknum) = r.ReadInt16()
 		Next blocknum
 		' The y, z and ae planes follow one another, each blocklen bytes long.
-		fs.Seek(CLng((HEADER_LEN + blocklen)), SeekOrigin.Begin)
+		fs.Seek(HEADER_LEN + blocklen, SeekOrigin.Begin)
 		' z(index)読み出し
 		For blocknum = 0 To i - 1
 			z(index)(blocknum) = r.ReadInt16()
 		Next blocknum
-		fs.Seek(CLng((HEADER_LEN + (blocklen * 2))), SeekOrigin.Begin)
+		fs.Seek(HEADER_LEN + blocklen * 2, SeekOrigin.Begin)
 		' ae(index)読み出し
 		For blocknum = 0 To i - 1
 			ae(index)(blocknum) = r.ReadInt16()
@@ -373,26 +373,26 @@ Partial Public Class MainForm
 						data(0) = ((x - 1) * YSpeed(CursorNo) / SampSpeed(SampleSpeed(CursorNo) - 1))
 						data(1) = data(5)
 						' Counts scale as raw / FullCnt * FullScale, so 500 / 1000 * 20 gives 10.
-						data(2) = CDbl(y(CursorNo)(x - 1) / YFullCnt(CursorNo) * YFullScale(CursorNo))
-						data(3) = CDbl(y(CursorNo)(x) / YFullCnt(CursorNo) * YFullScale(CursorNo))
+						data(2) = y(CursorNo)(x - 1) / YFullCnt(CursorNo) * YFullScale(CursorNo)
+						data(3) = y(CursorNo)(x) / YFullCnt(CursorNo) * YFullScale(CursorNo)
 					ElseIf data(5) < CursorPos Then
 						data(0) = data(5)
 						data(1) = ((x + 1) * YSpeed(CursorNo) / SampSpeed(SampleSpeed(CursorNo) - 1))
-						data(2) = CDbl(y(CursorNo)(x) / YFullCnt(CursorNo) * YFullScale(CursorNo))
-						data(3) = CDbl(y(CursorNo)(x + 1) / YFullCnt(CursorNo) * YFullScale(CursorNo))
+						data(2) = y(CursorNo)(x) / YFullCnt(CursorNo) * YFullScale(CursorNo)
+						data(3) = y(CursorNo)(x + 1) / YFullCnt(CursorNo) * YFullScale(CursorNo)
 					End If
 					data(4) = (data(3) - data(2)) / (data(1) - data(0)) * (CursorPos - data(0)) + data(2)
 					If CursorPos < data(5) Then
-						data(2) = CDbl(z(CursorNo)(x - 1) / ZFullCnt(CursorNo) * ZFullScale(CursorNo))
-						data(3) = CDbl(z(CursorNo)(x) / ZFullCnt(CursorNo) * ZFullScale(CursorNo))
+						data(2) = z(CursorNo)(x - 1) / ZFullCnt(CursorNo) * ZFullScale(CursorNo)
+						data(3) = z(CursorNo)(x) / ZFullCnt(CursorNo) * ZFullScale(CursorNo)
 					ElseIf data(5) < CursorPos Then
-						data(2) = CDbl(z(CursorNo)(x) / ZFullCnt(CursorNo) * ZFullScale(CursorNo))
-						data(3) = CDbl(z(CursorNo)(x + 1) / ZFullCnt(CursorNo) * ZFullScale(CursorNo))
+						data(2) = z(CursorNo)(x) / ZFullCnt(CursorNo) * ZFullScale(CursorNo)
+						data(3) = z(CursorNo)(x + 1) / ZFullCnt(CursorNo) * ZFullScale(CursorNo)
 					End If
 					data(5) = (data(3) - data(2)) / (data(1) - data(0)) * (CursorPos - data(0)) + data(2)
 				Else
-					data(4) = CDbl(y(CursorNo)(x) / YFullCnt(CursorNo) * YFullScale(CursorNo))
-					data(5) = CDbl(z(CursorNo)(x) / ZFullCnt(CursorNo) * ZFullScale(CursorNo))
+					data(4) = y(CursorNo)(x) / YFullCnt(CursorNo) * YFullScale(CursorNo)
+					data(5) = z(CursorNo)(x) / ZFullCnt(CursorNo) * ZFullScale(CursorNo)
 				End If
 				' The nearest sample index is stored back into CursorPosX, the same field the
 				' DRANEBEX-1000 header fills.
