@@ -1,7 +1,5 @@
 Option Strict Off
 Option Explicit On
-Imports VB = Microsoft.VisualBasic
-Imports NationalInstruments
 Imports NationalInstruments.UI
 Imports NationalInstruments.UI.WindowsForms
 Partial Public Class MainForm
@@ -32,7 +30,7 @@ Partial Public Class MainForm
             YAxisAe.Visible = False
             ' Plots 0-4 hold Y force, 5-9 hold Z force, and 10-14 hold AE, one per file slot.
             For i = 0 To 14
-                CType(ScatterGraph1.Plots(i), Plot).ClearData()
+                ScatterGraph1.Plots(i).ClearData()
                 ScatterGraph1.Plots(i).Visible = False
             Next
             MinX = 0.0
@@ -58,8 +56,8 @@ Partial Public Class MainForm
             Exit Function
         End If
 
-        CType(ScatterGraph1.Plots(0), XYPlot).XAxis.Caption = "mm"
-        CType(ScatterGraph1.Plots(0), XYPlot).XAxis.Visible = True
+        ScatterGraph1.Plots(0).XAxis.Caption = "mm"
+        ScatterGraph1.Plots(0).XAxis.Visible = True
         RedrawBtn.Enabled = True
         If YDispFlag Or ZDispFlag Then
             CursorBtn.Enabled = True
@@ -208,22 +206,22 @@ Partial Public Class MainForm
             ' Set mili gram as the unit if the highest force value is lower than 1kg
             If System.Math.Abs(MaxData) < 1 Then
                 Z_Expand = 1000 : MaxData = MaxData * Z_Expand : MinData = MinData * Z_Expand
-                CType(ScatterGraph1.Plots(0), XYPlot).YAxis.Caption = "F (gf)"
+                ScatterGraph1.Plots(0).YAxis.Caption = "F (gf)"
             Else
                 Z_Expand = 1
-                CType(ScatterGraph1.Plots(0), XYPlot).YAxis.Caption = "F (kgf)"
+                ScatterGraph1.Plots(0).YAxis.Caption = "F (kgf)"
             End If
-            CType(ScatterGraph1.Plots(0), XYPlot).YAxis.Visible = True
+            ScatterGraph1.Plots(0).YAxis.Visible = True
         Else
-            CType(ScatterGraph1.Plots(0), XYPlot).YAxis.Visible = False
+            ScatterGraph1.Plots(0).YAxis.Visible = False
         End If
 
         ScatterGraph1.ZoomXY(ScatterGraph1.Plots(0), MinX, MinData, MaxX - MinX, MaxData - MinData)
 
         If AEDispFlag Then
-            CType(ScatterGraph1.Plots(10), XYPlot).YAxis.Visible = True
+            ScatterGraph1.Plots(10).YAxis.Visible = True
         Else
-            CType(ScatterGraph1.Plots(10), XYPlot).YAxis.Visible = False
+            ScatterGraph1.Plots(10).YAxis.Visible = False
         End If
         DrawStatus = 1
         ' Redraw Grid
@@ -245,7 +243,7 @@ Partial Public Class MainForm
                     wTmp = 1
                 End If
                 wTmp = wTmp * 10 ^ (System.Math.Truncate(System.Math.Log10(wDiv)))
-                CType(XAxis1.MajorDivisions, ScaleDivisions).Interval = wTmp
+                XAxis1.MajorDivisions.Interval = wTmp
             End If
             XAxis1.MajorDivisions.GridVisible = True
         Else
@@ -266,7 +264,7 @@ Partial Public Class MainForm
                     wTmp = 1
                 End If
                 wTmp = wTmp * 10 ^ (System.Math.Truncate(System.Math.Log10(wDiv)))
-                CType(YAxis1.MajorDivisions, ScaleDivisions).Interval = wTmp
+                YAxis1.MajorDivisions.Interval = wTmp
             End If
             YAxis1.MajorDivisions.GridVisible = True
         Else
@@ -302,19 +300,18 @@ Partial Public Class MainForm
                 If DFileChkBox(i).Checked = True Then
                     Call drawDataB(i, y(i), z(i), ae(i))
                     ' 2.7.2
-                    MaxData = CType(ScatterGraph1.Plots(0), XYPlot).YAxis.Range.Maximum
-                    MinData = CType(ScatterGraph1.Plots(0), XYPlot).YAxis.Range.Minimum
+                    MaxData = ScatterGraph1.Plots(0).YAxis.Range.Maximum
+                    MinData = ScatterGraph1.Plots(0).YAxis.Range.Minimum
                 Else
                     ' Added in v1.1.0
-                    CType(ScatterGraph1.Plots(i), Plot).ClearData()
-                    CType(ScatterGraph1.Plots(5 + i), Plot).ClearData()
-                    CType(ScatterGraph1.Plots(10 + i), Plot).ClearData()
+                    ScatterGraph1.Plots(i).ClearData()
+                    ScatterGraph1.Plots(5 + i).ClearData()
+                    ScatterGraph1.Plots(10 + i).ClearData()
                 End If
             Next
         End If
 
         DrawStatus = 0
-        Exit Sub
     End Sub
 
     ' Draw data for each active file
@@ -333,7 +330,7 @@ Partial Public Class MainForm
             My.Application.DoEvents()
             ' Index to distance is (index / sample rate) * speed. With index 500, rate 1000 and
             ' speed 2, the result is 1.0.
-            dx1(i) = ((CType(i + StaDp(j), Double) / SampSpeed(SampleSpeed(j) - 1))) * YSpeed(j)
+            dx1(i) = (i + StaDp(j)) / SampSpeed(SampleSpeed(j) - 1) * YSpeed(j)
         Next
 
         If AEDispFlag Then
@@ -341,12 +338,12 @@ Partial Public Class MainForm
                 My.Application.DoEvents()
                 dae1(i) = ae(i + StaDp(j))
             Next
-            CType(ScatterGraph1.Plots(10 + j), Plot).Visible = True
+            ScatterGraph1.Plots(10 + j).Visible = True
             ' PlotXY draws k points starting at element 0, which are samples StaDp..EndDp.
             ScatterGraph1.Plots(10 + j).PlotXY(dx1, dae1, 0, k)
         Else
-            CType(ScatterGraph1.Plots(10 + j), Plot).Visible = False
-            CType(ScatterGraph1.Plots(10 + j), Plot).ClearData()
+            ScatterGraph1.Plots(10 + j).Visible = False
+            ScatterGraph1.Plots(10 + j).ClearData()
         End If
 
         ' Cap k so StaDp + k stays within the recorded point count before reading y and z.
@@ -358,11 +355,11 @@ Partial Public Class MainForm
                 ' Z_Expand keeps the values in the unit shown on the Y caption, gf or kgf.
                 dy1(i) = (y(i + StaDp(j)) / YFullCnt(j) * YFullScale(j)) * Z_Expand
             Next
-            CType(ScatterGraph1.Plots(j), Plot).Visible = True
+            ScatterGraph1.Plots(j).Visible = True
             ScatterGraph1.Plots(j).PlotXY(dx1, dy1, 0, k)
         Else
-            CType(ScatterGraph1.Plots(j), Plot).Visible = False
-            CType(ScatterGraph1.Plots(j), Plot).ClearData()
+            ScatterGraph1.Plots(j).Visible = False
+            ScatterGraph1.Plots(j).ClearData()
         End If
 
         'Z Plots
@@ -371,11 +368,11 @@ Partial Public Class MainForm
                 My.Application.DoEvents()
                 dz1(i) = ((z(i + StaDp(j)) / ZFullCnt(j)) * ZFullScale(j)) * Z_Expand
             Next
-            CType(ScatterGraph1.Plots(5 + j), Plot).Visible = True
+            ScatterGraph1.Plots(5 + j).Visible = True
             ScatterGraph1.Plots(5 + j).PlotXY(dx1, dz1, 0, k)
         Else
-            CType(ScatterGraph1.Plots(5 + j), Plot).Visible = False
-            CType(ScatterGraph1.Plots(5 + j), Plot).ClearData()
+            ScatterGraph1.Plots(5 + j).Visible = False
+            ScatterGraph1.Plots(5 + j).ClearData()
         End If
     End Sub
 

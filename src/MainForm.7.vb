@@ -1,6 +1,4 @@
 Imports System.IO
-Imports System.IO.Ports
-Imports System.Data.OleDb.OleDbCommand
 Imports NationalInstruments.UI
 Imports System.Drawing.Printing
 
@@ -182,8 +180,8 @@ Partial Public Class MainForm
                             ' A raw count is scaled to engineering units as count / full count *
                             ' full scale. For example, 2048 of 4096 at 50 kgf full scale gives 25
                             ' kgf.
-                            DataTemp(1) = CDbl(y(j)(i)) / CDbl(YFullCnt(j)) * YFullScale(j)
-                            DataTemp(2) = CDbl(z(j)(i)) / CDbl(ZFullCnt(j)) * ZFullScale(j)
+                            DataTemp(1) = y(j)(i) / YFullCnt(j) * YFullScale(j)
+                            DataTemp(2) = z(j)(i) / ZFullCnt(j) * ZFullScale(j)
                             ' The third format section prints zero, including small negatives that
                             ' round to zero, as 0.0000 rather than -0.0000.
                             tw.Write(DataTemp(0).ToString("#0.0000;-#0.0000;0.0000"))
@@ -192,7 +190,7 @@ Partial Public Class MainForm
                             tw.Write(", ")
                             tw.Write(DataTemp(2).ToString("#0.0000;-#0.0000;0.0000"))
                             tw.Write(", ")
-                            tw.WriteLine(CType(ae(j)(i), Integer).ToString)
+                            tw.WriteLine(ae(j)(i).ToString)
                         Next
                         tw.Close()
                     End If
@@ -300,11 +298,9 @@ Partial Public Class MainForm
         Dim ygr As Graphics = e.Graphics
         Dim j As Integer
         Dim Width As Integer = e.MarginBounds.Width
-        Dim Height As Integer = e.MarginBounds.Height
         Dim yPos As Single
         Dim xpos As Single
         Dim i As Short
-        Dim StrData(31) As Char
         Dim PrintFont As Font = New Font("Arial", 11)
         '  Logoを印刷
         yPos = e.PageBounds.Top + 40
@@ -343,50 +339,47 @@ Partial Public Class MainForm
     End Sub
     '印刷ヘッダー部を印字。値は左側のみ
     Private Sub PrintHeadA(ByVal e As System.Drawing.Printing.PrintPageEventArgs, ByVal xpos As Integer, ByVal PFont As Font)
-        Dim StrData2 As String
         Dim ygr As Graphics
-        Dim i As Integer
-        Dim StrData(31) As Char
         Dim ypos As Integer
 
         ygr = e.Graphics
         ypos = e.MarginBounds.Top + (PFont.GetHeight(ygr) * 2)
-        ygr.DrawString("File Name :", PFont, Brushes.Black, CType(xpos, Single), CType(ypos, Single))
+        ygr.DrawString("File Name :", PFont, Brushes.Black, xpos, ypos)
         ypos = e.MarginBounds.Top + (PFont.GetHeight(ygr) * 3)
-        ygr.DrawString("Meas Date :", PFont, Brushes.Black, CType(xpos, Single), CType(ypos, Single))
+        ygr.DrawString("Meas Date :", PFont, Brushes.Black, xpos, ypos)
         ypos = e.MarginBounds.Top + (PFont.GetHeight(ygr) * 4)
-        ygr.DrawString("Meas Time :", PFont, Brushes.Black, CType(xpos, Single), CType(ypos, Single))
+        ygr.DrawString("Meas Time :", PFont, Brushes.Black, xpos, ypos)
         ypos = e.MarginBounds.Top + (PFont.GetHeight(ygr) * 5)
-        ygr.DrawString("Operator :", PFont, Brushes.Black, CType(xpos, Single), CType(ypos, Single))
+        ygr.DrawString("Operator :", PFont, Brushes.Black, xpos, ypos)
         ypos = e.MarginBounds.Top + (PFont.GetHeight(ygr) * 6)
-        ygr.DrawString("Sample Name :", PFont, Brushes.Black, CType(xpos, Single), CType(ypos, Single))
+        ygr.DrawString("Sample Name :", PFont, Brushes.Black, xpos, ypos)
         ypos = e.MarginBounds.Top + (PFont.GetHeight(ygr) * 7)
-        ygr.DrawString("Test Mode :", PFont, Brushes.Black, CType(xpos, Single), CType(ypos, Single))
+        ygr.DrawString("Test Mode :", PFont, Brushes.Black, xpos, ypos)
         ypos = e.MarginBounds.Top + (PFont.GetHeight(ygr) * 8)
-        ygr.DrawString("Y Full Sc : ", PFont, Brushes.Black, CType(xpos, Single), CType(ypos, Single))
+        ygr.DrawString("Y Full Sc : ", PFont, Brushes.Black, xpos, ypos)
         ypos = e.MarginBounds.Top + (PFont.GetHeight(ygr) * 9)
-        ygr.DrawString("Z Full Sc : ", PFont, Brushes.Black, CType(xpos, Single), CType(ypos, Single))
+        ygr.DrawString("Z Full Sc : ", PFont, Brushes.Black, xpos, ypos)
         ypos = e.MarginBounds.Top + (PFont.GetHeight(ygr) * 10)
-        ygr.DrawString("Y Speed :", PFont, Brushes.Black, CType(xpos, Single), CType(ypos, Single))
+        ygr.DrawString("Y Speed :", PFont, Brushes.Black, xpos, ypos)
         ypos = e.MarginBounds.Top + (PFont.GetHeight(ygr) * 11)
-        ygr.DrawString("Distance :", PFont, Brushes.Black, CType(xpos, Single), CType(ypos, Single))
+        ygr.DrawString("Distance :", PFont, Brushes.Black, xpos, ypos)
         ypos = e.MarginBounds.Top + (PFont.GetHeight(ygr) * 12)
-        ygr.DrawString("Start Ld :", PFont, Brushes.Black, CType(xpos, Single), CType(ypos, Single))
+        ygr.DrawString("Start Ld :", PFont, Brushes.Black, xpos, ypos)
         ypos = e.MarginBounds.Top + (PFont.GetHeight(ygr) * 13)
-        ygr.DrawString("End Ld :", PFont, Brushes.Black, CType(xpos, Single), CType(ypos, Single))
+        ygr.DrawString("End Ld :", PFont, Brushes.Black, xpos, ypos)
         ypos = e.MarginBounds.Top + (PFont.GetHeight(ygr) * 14)
-        ygr.DrawString("Samp Speed :", PFont, Brushes.Black, CType(xpos, Single), CType(ypos, Single))
+        ygr.DrawString("Samp Speed :", PFont, Brushes.Black, xpos, ypos)
         '  カーソル値の項目名を印刷
         If CursorEnable = True Then
             ' The cursor rows start one line below the graph. The graph starts at row 16 and is
             ' width/√2 high, so a 650-unit margin width puts the first cursor row about 460 units
             ' below row 17.
             ypos = e.MarginBounds.Top + (PFont.GetHeight(ygr) * 17) + (e.MarginBounds.Width / Math.Sqrt(2))
-            e.Graphics.DrawString("X Value [mm] :", PFont, Brushes.Black, CType(xpos, Single), CType(ypos, Single))
+            e.Graphics.DrawString("X Value [mm] :", PFont, Brushes.Black, xpos, ypos)
             ypos = ypos + PFont.GetHeight(ygr)
-            e.Graphics.DrawString("Y Value [kgF(N)] :", PFont, Brushes.Black, CType(xpos, Single), CType(ypos, Single))
+            e.Graphics.DrawString("Y Value [kgF(N)] :", PFont, Brushes.Black, xpos, ypos)
             ypos = ypos + PFont.GetHeight(ygr)
-            e.Graphics.DrawString("Z Value [kgF(N)] :", PFont, Brushes.Black, CType(xpos, Single), CType(ypos, Single))
+            e.Graphics.DrawString("Z Value [kgF(N)] :", PFont, Brushes.Black, xpos, ypos)
         End If
     End Sub
 
@@ -402,70 +395,66 @@ Partial Public Class MainForm
 
         ygr = e.Graphics
         ypos = e.MarginBounds.Top + (PFont.GetHeight(ygr) * 2)
-        ygr.DrawString(DFileTxtBox(index).Text, PFont, Brushes.Black, CType(xpos, Single), CType(ypos, Single))
+        ygr.DrawString(DFileTxtBox(index).Text, PFont, Brushes.Black, xpos, ypos)
         '測定日
         ypos = e.MarginBounds.Top + (PFont.GetHeight(ygr) * 3)
         ' Date and Time take the first 16 characters of the buffer.
-        i = 0
         For i = 0 To 15
             StrData(i) = ChrW(DateStr(index)(i))
         Next
         StrData2 = New String(StrData, 0, 16)
-        ygr.DrawString(StrData2, PFont, Brushes.Black, CType(xpos, Single), CType(ypos, Single))
+        ygr.DrawString(StrData2, PFont, Brushes.Black, xpos, ypos)
         '測定時間
         ypos = e.MarginBounds.Top + (PFont.GetHeight(ygr) * 4)
-        i = 0
         For i = 0 To 15
             StrData(i) = ChrW(TimeStr(index)(i))
         Next
         StrData2 = New String(StrData, 0, 16)
-        ygr.DrawString(StrData2, PFont, Brushes.Black, CType(xpos, Single), CType(ypos, Single))
+        ygr.DrawString(StrData2, PFont, Brushes.Black, xpos, ypos)
         'オペレータ名
         ypos = e.MarginBounds.Top + (PFont.GetHeight(ygr) * 5)
-        i = 0
         For i = 0 To 31
             StrData(i) = ChrW(Operators(index)(i))
         Next
         StrData2 = New String(StrData, 0, 32)
-        ygr.DrawString(StrData2, PFont, Brushes.Black, CType(xpos, Single), CType(ypos, Single))
+        ygr.DrawString(StrData2, PFont, Brushes.Black, xpos, ypos)
         ypos = e.MarginBounds.Top + (PFont.GetHeight(ygr) * 6)
-        i = 0
         For i = 0 To 31
             StrData(i) = ChrW(Samples(index)(i))
         Next
         StrData2 = New String(StrData, 0, 32)
-        ygr.DrawString(StrData2, PFont, Brushes.Black, CType(xpos, Single), CType(ypos, Single))
+        ygr.DrawString(StrData2, PFont, Brushes.Black, xpos, ypos)
         ypos = e.MarginBounds.Top + (PFont.GetHeight(ygr) * 7)
         If AMeasMode(index) = 0 Then
-            ygr.DrawString("Normal", PFont, Brushes.Black, CType(xpos, Single), CType(ypos, Single))
+            ygr.DrawString("Normal", PFont, Brushes.Black, xpos, ypos)
         ElseIf AMeasMode(index) = 1 Then
-            ygr.DrawString("Const", PFont, Brushes.Black, CType(xpos, Single), CType(ypos, Single))
+            ygr.DrawString("Const", PFont, Brushes.Black, xpos, ypos)
         End If
         ypos = e.MarginBounds.Top + (PFont.GetHeight(ygr) * 8)
-        ygr.DrawString((YFullScale(index)).ToString("#0 [Kgf];-#0 [Kgf];0 [Kgf]"), PFont, Brushes.Black, CType(xpos, Single), CType(ypos, Single))
+        ygr.DrawString((YFullScale(index)).ToString("#0 [Kgf];-#0 [Kgf];0 [Kgf]"), PFont, Brushes.Black, xpos, ypos)
         ypos = e.MarginBounds.Top + (PFont.GetHeight(ygr) * 9)
-        ygr.DrawString((ZFullScale(index)).ToString("#0 [Kgf];-#0 [Kgf];0 [Kgf]"), PFont, Brushes.Black, CType(xpos, Single), CType(ypos, Single))
+        ygr.DrawString((ZFullScale(index)).ToString("#0 [Kgf];-#0 [Kgf];0 [Kgf]"), PFont, Brushes.Black, xpos, ypos)
         ypos = e.MarginBounds.Top + (PFont.GetHeight(ygr) * 10)
-        ygr.DrawString((YSpeed(index)).ToString("#0.00 [mm/s];-#0.00 [mm/s];0.00 [mm/s]"), PFont, Brushes.Black, CType(xpos, Single), CType(ypos, Single))
+        ygr.DrawString((YSpeed(index)).ToString("#0.00 [mm/s];-#0.00 [mm/s];0.00 [mm/s]"), PFont, Brushes.Black, xpos, ypos)
         ypos = e.MarginBounds.Top + (PFont.GetHeight(ygr) * 11)
-        ygr.DrawString((Distance(index)).ToString("#0 [mm];-#0 [mm];0 [mm]"), PFont, Brushes.Black, CType(xpos, Single), CType(ypos, Single))
+        ygr.DrawString((Distance(index)).ToString("#0 [mm];-#0 [mm];0 [mm]"), PFont, Brushes.Black, xpos, ypos)
         ypos = e.MarginBounds.Top + (PFont.GetHeight(ygr) * 12)
-        ygr.DrawString((ZStartLoad(index)).ToString("#0.00 [Kgf];-#0.00 [Kgf];0.00 [Kgf]"), PFont, Brushes.Black, CType(xpos, Single), CType(ypos, Single))
+        ygr.DrawString((ZStartLoad(index)).ToString("#0.00 [Kgf];-#0.00 [Kgf];0.00 [Kgf]"), PFont, Brushes.Black, xpos, ypos)
         ypos = e.MarginBounds.Top + (PFont.GetHeight(ygr) * 13)
-        ygr.DrawString((ZEndLoad(index)).ToString("#0.00 [Kgf];-#0.00 [Kgf];0.00 [Kgf]"), PFont, Brushes.Black, CType(xpos, Single), CType(ypos, Single))
+        ygr.DrawString((ZEndLoad(index)).ToString("#0.00 [Kgf];-#0.00 [Kgf];0.00 [Kgf]"), PFont, Brushes.Black, xpos, ypos)
         ypos = e.MarginBounds.Top + (PFont.GetHeight(ygr) * 14)
         If SampleSpeed(index) = 1 Then
-            ygr.DrawString("15 [pt/s]", PFont, Brushes.Black, CType(xpos, Single), CType(ypos, Single))
+            ygr.DrawString("15 [pt/s]", PFont, Brushes.Black, xpos, ypos)
         ElseIf SampleSpeed(index) = 2 Then
-            ygr.DrawString("30 [pt/s]", PFont, Brushes.Black, CType(xpos, Single), CType(ypos, Single))
+            ygr.DrawString("30 [pt/s]", PFont, Brushes.Black, xpos, ypos)
         ElseIf SampleSpeed(index) = 3 Then
-            ygr.DrawString("60 [pt/s]", PFont, Brushes.Black, CType(xpos, Single), CType(ypos, Single))
+            ygr.DrawString("60 [pt/s]", PFont, Brushes.Black, xpos, ypos)
         ElseIf SampleSpeed(index) = 4 Then
-            ygr.DrawString("120 [pt/s]", PFont, Brushes.Black, CType(xpos, Single), CType(ypos, Single))
+            ygr.DrawString("120 [pt/s]", PFont, Brushes.Black, xpos, ypos)
         ElseIf SampleSpeed(index) = 5 Then
-            ygr.DrawString("240 [pt/s]", PFont, Brushes.Black, CType(xpos, Single), CType(ypos, Single))
+            ygr.DrawString("240 [pt/s]", PFont, Brushes.Black, xpos, ypos)
         ElseIf SampleSpeed(index) = 6 Then
-            ygr.DrawString("480 [pt/s]", PFont, Brushes.Black, CType(xpos, Single), CType(ypos, Single))
+            ygr.DrawString("480 [pt/s]", PFont, Brushes.Black, xpos, ypos)
         End If
         '  選択されたインデックスのカーソル位置決定と印刷値
         If CursorEnable = True Then
@@ -473,7 +462,7 @@ Partial Public Class MainForm
             ypos = rect1.Top + (PFont.GetHeight(ygr) * 17) + (e.MarginBounds.Width / Math.Sqrt(2))
             ' All runs share one cursor distance, so every run column prints the same X value.
             StrData2 = CursorPos.ToString("#0.000")
-            e.Graphics.DrawString(StrData2, PFont, Brushes.Black, CType(xpos, Single), CType(ypos, Single))
+            e.Graphics.DrawString(StrData2, PFont, Brushes.Black, xpos, ypos)
             ypos = ypos + PFont.GetHeight(e.Graphics)
             PrintDranebexVal(e, index, xpos, ypos, PFont)
         End If
@@ -482,7 +471,7 @@ Partial Public Class MainForm
     '  指定されたインデックスの情報を印字する
     Private Sub PrintDranebexVal(ByVal e As System.Drawing.Printing.PrintPageEventArgs, ByVal index As Integer, ByVal xPos As Integer, _
                             ByRef yPos As Integer, ByVal PFont As Font)
-        Dim Text As String
+        Dim valueText As String
         Dim i As Integer
         Dim ValueL(5) As Double
         '  CursorPos位置のサンプルポイントを見つける
@@ -497,13 +486,13 @@ Partial Public Class MainForm
                 If CursorPos < ValueL(5) Then
                     ValueL(0) = (i - 1) * YSpeed(index) / SampSpeed(SampleSpeed(index) - 1)
                     ValueL(1) = ValueL(5)
-                    ValueL(2) = (CType(y(index)(i - 1), Double) / CType(YFullCnt(index), Double)) * YFullScale(index)
-                    ValueL(3) = (CType(y(index)(i), Double) / CType(YFullCnt(index), Double)) * YFullScale(index)
+                    ValueL(2) = (y(index)(i - 1) / YFullCnt(index)) * YFullScale(index)
+                    ValueL(3) = (y(index)(i) / YFullCnt(index)) * YFullScale(index)
                 ElseIf ValueL(5) < CursorPos Then
                     ValueL(0) = ValueL(5)
                     ValueL(1) = (i + 1) * YSpeed(index) / SampSpeed(SampleSpeed(index) - 1)
-                    ValueL(2) = (CType(y(index)(i), Double) / CType(YFullCnt(index), Double)) * YFullScale(index)
-                    ValueL(3) = (CType(y(index)(i + 1), Double) / CType(YFullCnt(index), Double)) * YFullScale(index)
+                    ValueL(2) = (y(index)(i) / YFullCnt(index)) * YFullScale(index)
+                    ValueL(3) = (y(index)(i + 1) / YFullCnt(index)) * YFullScale(index)
                 End If
                 ' This is linear interpolation between the two samples around the cursor, with
                 ' ValueL(0) and ValueL(1) as their distances. The Z step reuses both.
@@ -511,27 +500,27 @@ Partial Public Class MainForm
                 ' ValueL(5) still holds the sample's distance here. It is only overwritten with
                 ' the Z result below, so these Z lines must stay after the Y interpolation.
                 If CursorPos < ValueL(5) Then
-                    ValueL(2) = (CType(z(index)(i - 1), Double) / CType(ZFullCnt(index), Double)) * ZFullScale(index)
-                    ValueL(3) = (CType(z(index)(i), Double) / CType(ZFullCnt(index), Double)) * ZFullScale(index)
+                    ValueL(2) = (z(index)(i - 1) / ZFullCnt(index)) * ZFullScale(index)
+                    ValueL(3) = (z(index)(i) / ZFullCnt(index)) * ZFullScale(index)
                 ElseIf ValueL(5) < CursorPos Then
-                    ValueL(2) = (CType(z(index)(i), Double) / CType(ZFullCnt(index), Double)) * ZFullScale(index)
-                    ValueL(3) = (CType(z(index)(i + 1), Double) / CType(ZFullCnt(index), Double)) * ZFullScale(index)
+                    ValueL(2) = (z(index)(i) / ZFullCnt(index)) * ZFullScale(index)
+                    ValueL(3) = (z(index)(i + 1) / ZFullCnt(index)) * ZFullScale(index)
                 End If
                 ValueL(5) = ((ValueL(3) - ValueL(2)) / (ValueL(1) - ValueL(0))) * (CursorPos - ValueL(0)) + ValueL(2)
             Else
-                ValueL(4) = (CType(y(index)(i), Double) / CType(YFullCnt(index), Double)) * YFullScale(index)
-                ValueL(5) = (CType(z(index)(i), Double) / CType(ZFullCnt(index), Double)) * ZFullScale(index)
+                ValueL(4) = (y(index)(i) / YFullCnt(index)) * YFullScale(index)
+                ValueL(5) = (z(index)(i) / ZFullCnt(index)) * ZFullScale(index)
             End If
             ' Multiplying by standard gravity (9.80665) converts kgf to N for the value printed in
             ' brackets.
             ValueL(0) = ValueL(4) * 9.80665
             ValueL(1) = ValueL(5) * 9.80665
-            Text = ((ValueL(4)).ToString("###0.00") + (ValueL(0)).ToString(" (###0.00)"))
-            e.Graphics.DrawString(Text, PFont, Brushes.Black, CType(xPos, Single), CType(yPos, Single))
+            valueText = ((ValueL(4)).ToString("###0.00") + (ValueL(0)).ToString(" (###0.00)"))
+            e.Graphics.DrawString(valueText, PFont, Brushes.Black, xPos, yPos)
             '  y pos を次の行のために変更する
             yPos = yPos + PFont.GetHeight(e.Graphics)
-            Text = ((ValueL(5)).ToString("###0.00") + (ValueL(1)).ToString(" (###0.00)"))
-            e.Graphics.DrawString(Text, PFont, Brushes.Black, CType(xPos, Single), CType(yPos, Single))
+            valueText = ((ValueL(5)).ToString("###0.00") + (ValueL(1)).ToString(" (###0.00)"))
+            e.Graphics.DrawString(valueText, PFont, Brushes.Black, xPos, yPos)
         End If
     End Sub
 
