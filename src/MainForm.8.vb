@@ -68,7 +68,6 @@ Partial Public Class MainForm
                         ByVal xPos As Integer, ByVal yPos As Integer, _
                         ByVal gwidth As Integer, ByVal gheight As Integer)
 
-        Dim flag As Boolean
         Dim i As Short
 
         ' This must match the reduction in PrintFrame, or the traces will not fit the drawn frame.
@@ -76,15 +75,13 @@ Partial Public Class MainForm
         gheight -= 50
 
         For i = 0 To 4
-            flag = DFileChkBox(i).Checked
-            If flag Then
+            If DFileChkBox(i).Checked Then
                 PrintDataB(g, i, gwidth, gheight, xPos, yPos, _
                             y(i), z(i), ae(i))
             End If
         Next i
 
-        flag = CursorEnable
-        If flag Then
+        If CursorEnable Then
             PrintCursor(g, gwidth, gheight, xPos, yPos)
         End If
 
@@ -253,12 +250,10 @@ Partial Public Class MainForm
         Dim Hstep, HStep2 As Double
         Dim SH, SV As Integer
         Dim i As Integer
-        Dim flag As Boolean
 
         Hstep = XAxis1.MajorDivisions.Interval
-        flag = XAxis1.MajorDivisions.GridVisible
 
-        If flag Then
+        If XAxis1.MajorDivisions.GridVisible Then
             StarPos.Y = y
             EndPos.Y = y + h
             ' SH becomes the first grid multiple at or above MinX. For example, MinX 0.25 with
@@ -280,8 +275,8 @@ Partial Public Class MainForm
                     EndPos.X = StarPos.X
                     g.DrawLine(Pens.Gray, StarPos, EndPos)
                     HStep2 = Hstep * i
-                    TextPos.X = CInt(CType(EndPos.X - 5, Single))
-                    TextPos.Y = CInt(CType(EndPos.Y + 10, Single))
+                    TextPos.X = EndPos.X - 5
+                    TextPos.Y = EndPos.Y + 10
                     g.DrawString(HStep2.ToString("#0.000"), PFont, Brushes.Black, _
                                 CType(TextPos, PointF))
                 End If
@@ -289,9 +284,8 @@ Partial Public Class MainForm
         End If
 
         Hstep = YAxis1.MajorDivisions.Interval
-        flag = YAxis1.MajorDivisions.GridVisible
 
-        If flag Then
+        If YAxis1.MajorDivisions.GridVisible Then
             StarPos.X = x
             EndPos.X = x + w
             SH = Int(MinData / Hstep)
@@ -307,8 +301,8 @@ Partial Public Class MainForm
                     EndPos.Y = StarPos.Y
                     g.DrawLine(Pens.Gray, StarPos, EndPos)
                     HStep2 = Hstep * i
-                    TextPos.X = CInt(CType(StarPos.X - 40, Single))
-                    TextPos.Y = CInt(CType(StarPos.Y - 5, Single))
+                    TextPos.X = StarPos.X - 40
+                    TextPos.Y = StarPos.Y - 5
                     g.DrawString(HStep2.ToString("###0.00"), PFont, Brushes.Black, _
                                 CType(TextPos, PointF))
                 End If
@@ -317,7 +311,7 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub SaveCstPos(ByVal index As Object)
+    Private Sub SaveCstPos(ByVal index As Integer)
 
         ' FileShare.None opens the file exclusively. If another process holds it, or the file is
         ' missing, the open throws.
@@ -333,8 +327,6 @@ Partial Public Class MainForm
         CursorFile.Seek(188, IO.SeekOrigin.Begin)
         BinWr.Write(CursorPosX(index))
 
-        ' Closing the BinaryWriter also closes the FileStream, so the second Close has no further
-        ' effect.
         BinWr.Close()
         CursorFile.Close()
 
@@ -343,11 +335,9 @@ Partial Public Class MainForm
     Private Sub MainForm_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 
         Dim i As Short
-        Dim flag As Boolean
 
         ' With the cursor off, the program ends at once without offering to save positions.
-        flag = Not CursorEnable
-        If flag Then
+        If Not CursorEnable Then
             End
         End If
 
@@ -387,7 +377,6 @@ Partial Public Class MainForm
 
     Private Sub ScatterGraph1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ScatterGraph1.MouseDown
 
-        Dim flag As Boolean
         Dim PlotArea1 As Rectangle
 
         PlotArea1 = ScatterGraph1.PlotAreaBounds
@@ -411,12 +400,10 @@ Partial Public Class MainForm
         Else
 
             ' A zoom drag starts only when the press is inside the plot area.
-            flag = (mousePoint1.X < PlotArea1.X) Or _
+            If (mousePoint1.X < PlotArea1.X) Or _
                        (PlotArea1.X + PlotArea1.Width < mousePoint1.X) Or _
                         (mousePoint1.Y < PlotArea1.Y) Or _
-                        (PlotArea1.Y + PlotArea1.Height < mousePoint1.Y)
-
-            If flag Then
+                        (PlotArea1.Y + PlotArea1.Height < mousePoint1.Y) Then
                 Exit Sub
             End If
 
@@ -431,7 +418,6 @@ Partial Public Class MainForm
 
     Private Sub ScatterGraph1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ScatterGraph1.MouseMove
 
-        Dim flag As Boolean
         Dim PlotArea1 As Rectangle
 
         If mouse_flag Then
@@ -444,20 +430,16 @@ Partial Public Class MainForm
             End If
             mousePoint2 = e.Location
 
-            flag = mousePoint2.X < PlotArea1.X
-            If flag Then
+            If mousePoint2.X < PlotArea1.X Then
                 mousePoint2.X = PlotArea1.X
             End If
-            flag = PlotArea1.X + PlotArea1.Width < mousePoint2.X
-            If flag Then
+            If PlotArea1.X + PlotArea1.Width < mousePoint2.X Then
                 mousePoint2.X = PlotArea1.X + PlotArea1.Width
             End If
-            flag = mousePoint2.Y < PlotArea1.Y
-            If flag Then
+            If mousePoint2.Y < PlotArea1.Y Then
                 mousePoint2.Y = PlotArea1.Y
             End If
-            flag = PlotArea1.Y + PlotArea1.Height < mousePoint2.Y
-            If flag Then
+            If PlotArea1.Y + PlotArea1.Height < mousePoint2.Y Then
                 mousePoint2.Y = PlotArea1.Y + PlotArea1.Height
             End If
 
@@ -482,7 +464,6 @@ Partial Public Class MainForm
     Private Sub ScatterGraph1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ScatterGraph1.MouseUp
 
         Dim RatioP1, RatioP2 As PointF
-        Dim flag As Boolean
         Dim PlotArea1 As Rectangle
         Dim StarP3, EndP4 As Point
 
@@ -497,8 +478,7 @@ Partial Public Class MainForm
             drawCursor(True, CursorPos)
             dispCursorValue()
         Else
-            flag = Not mouse_flag
-            If flag Then
+            If Not mouse_flag Then
                 Exit Sub
             End If
 
@@ -511,41 +491,34 @@ Partial Public Class MainForm
             PlotArea1 = ScatterGraph1.PlotAreaBounds
             mousePoint2 = e.Location
 
-            flag = mousePoint2.X < PlotArea1.X
-            If flag Then
+            If mousePoint2.X < PlotArea1.X Then
                 mousePoint2.X = PlotArea1.X
             End If
-            flag = PlotArea1.X + PlotArea1.Width < mousePoint2.X
-            If flag Then
+            If PlotArea1.X + PlotArea1.Width < mousePoint2.X Then
                 mousePoint2.X = PlotArea1.X + PlotArea1.Width
             End If
-            flag = mousePoint2.Y < PlotArea1.Y
-            If flag Then
+            If mousePoint2.Y < PlotArea1.Y Then
                 mousePoint2.Y = PlotArea1.Y
             End If
-            flag = PlotArea1.Y + PlotArea1.Height < mousePoint2.Y
-            If flag Then
+            If PlotArea1.Y + PlotArea1.Height < mousePoint2.Y Then
                 mousePoint2.Y = PlotArea1.Y + PlotArea1.Height
             End If
 
             ' A drag with zero width or height is ignored, so a plain click does not zoom.
-            flag = (mousePoint1.X = mousePoint2.X) Or (mousePoint1.Y = mousePoint2.Y)
-            If flag Then
+            If (mousePoint1.X = mousePoint2.X) Or (mousePoint1.Y = mousePoint2.Y) Then
                 Exit Sub
             End If
 
             ' Orders the corners so StarP3 is the top-left and EndP4 the bottom-right, whichever
             ' way the user dragged.
-            flag = mousePoint1.X < mousePoint2.X
-            If flag Then
+            If mousePoint1.X < mousePoint2.X Then
                 StarP3.X = mousePoint1.X
                 EndP4.X = mousePoint2.X
             Else
                 StarP3.X = mousePoint2.X
                 EndP4.X = mousePoint1.X
             End If
-            flag = mousePoint1.Y < mousePoint2.Y
-            If flag Then
+            If mousePoint1.Y < mousePoint2.Y Then
                 StarP3.Y = mousePoint1.Y
                 EndP4.Y = mousePoint2.Y
             Else
@@ -558,37 +531,29 @@ Partial Public Class MainForm
 
             ' Virtual coordinates are fractions of the plot area. They are clamped to 0..1 so the
             ' zoom never extends past the current range.
-            flag = RatioP1.X < 0
-            If flag Then
+            If RatioP1.X < 0 Then
                 RatioP1.X = 0
             End If
-            flag = RatioP1.Y < 0
-            If flag Then
+            If RatioP1.Y < 0 Then
                 RatioP1.Y = 0
             End If
-            flag = RatioP2.X < 0
-            If flag Then
+            If RatioP2.X < 0 Then
                 RatioP2.X = 0
             End If
-            flag = RatioP2.Y < 0
-            If flag Then
+            If RatioP2.Y < 0 Then
                 RatioP2.Y = 0
             End If
 
-            flag = 1 < RatioP1.X
-            If flag Then
+            If 1 < RatioP1.X Then
                 RatioP1.X = 1
             End If
-            flag = 1 < RatioP1.Y
-            If flag Then
+            If 1 < RatioP1.Y Then
                 RatioP1.Y = 1
             End If
-            flag = 1 < RatioP2.X
-            If flag Then
+            If 1 < RatioP2.X Then
                 RatioP2.X = 1
             End If
-            flag = 1 < RatioP2.Y
-            If flag Then
+            If 1 < RatioP2.Y Then
                 RatioP2.Y = 1
             End If
 
@@ -618,11 +583,9 @@ Partial Public Class MainForm
 
         Dim PointCnt As Double
         Dim i As Short
-        Dim flag, flag2 As Boolean
         Dim PointCount As UInteger
 
-        flag = ScatterGraph1.Cursors(CursorNo).Visible
-        If flag Then
+        If ScatterGraph1.Cursors(CursorNo).Visible Then
             MovLeftBtnFlag = True
             ' The loop repeats the step every 200 ms while the button stays pressed. DoEvents lets
             ' the MouseUp and MouseLeave handlers clear the flag, and without it the loop would
@@ -632,24 +595,20 @@ Partial Public Class MainForm
 
                 ' With MovUpDn1 enabled, the cursor moves by distance and every stored sample
                 ' index is cleared, so the sample mode recomputes from the distance.
-                flag = MovUpDn1.Enabled
-                If flag Then
+                If MovUpDn1.Enabled Then
                     PointCnt = Convert.ToDouble(MovUpDn1.Value)
                     CursorPos -= PointCnt
                     For i = 0 To 4
                         CursorPoint(i) = 0
                     Next i
-                    flag = CursorPos < MinX
-                    If flag Then
+                    If CursorPos < MinX Then
                         CursorPos = MinX
                     End If
                 Else
-                    flag = MovUpDn2.Enabled
-                    If flag Then
+                    If MovUpDn2.Enabled Then
                         ' A CursorPoint of 0 means no sample index is held, so it is derived from
                         ' the distance. For example, 2.0 / 0.5 * 100 = 400.
-                        flag2 = CursorPoint(CursorNo) = 0
-                        If flag2 Then
+                        If CursorPoint(CursorNo) = 0 Then
                             CursorPoint(CursorNo) = CInt((CursorPos / _
                                                             YSpeed(CursorNo) * _
                                                             SampSpeed(SampleSpeed(CursorNo) - 1)))
@@ -658,12 +617,10 @@ Partial Public Class MainForm
                         CursorPoint(CursorNo) -= PointCount
                         ' The sample index is kept within this run's StaDp..EndDp before being
                         ' turned back into a distance.
-                        flag2 = CursorPoint(CursorNo) < StaDp(CursorNo)
-                        If flag2 Then
+                        If CursorPoint(CursorNo) < StaDp(CursorNo) Then
                             CursorPoint(CursorNo) = StaDp(CursorNo)
                         End If
-                        flag2 = EndDp(CursorNo) < CursorPoint(CursorNo)
-                        If flag2 Then
+                        If EndDp(CursorNo) < CursorPoint(CursorNo) Then
                             CursorPoint(CursorNo) = EndDp(CursorNo)
                         End If
                         CursorPos = (CursorPoint(CursorNo) * _
@@ -672,8 +629,7 @@ Partial Public Class MainForm
                         ' Indices of the other runs are cleared because they no longer match the
                         ' new position.
                         For i = 0 To 4
-                            flag2 = i <> CursorNo
-                            If flag2 Then
+                            If i <> CursorNo Then
                                 CursorPoint(i) = 0
                             End If
                         Next i
@@ -707,51 +663,42 @@ Partial Public Class MainForm
 
         Dim PointCnt As Double
         Dim i As Short
-        Dim flag, flag2 As Boolean
         Dim PointCount As UInteger
 
-        flag = ScatterGraph1.Cursors(CursorNo).Visible
-        If flag Then
+        If ScatterGraph1.Cursors(CursorNo).Visible Then
             MovRightBtnFlag = True
             Do While MovRightBtnFlag
                 drawCursor(False, CursorPos)
 
-                flag = MovUpDn1.Enabled
-                If flag Then
+                If MovUpDn1.Enabled Then
                     PointCnt = Convert.ToDouble(MovUpDn1.Value)
                     CursorPos += PointCnt
                     For i = 0 To 4
                         CursorPoint(i) = 0
                     Next i
-                    flag = MaxX < CursorPos
-                    If flag Then
+                    If MaxX < CursorPos Then
                         CursorPos = MaxX
                     End If
                 Else
-                    flag = MovUpDn2.Enabled
-                    If flag Then
-                        flag2 = CursorPoint(CursorNo) = 0
-                        If flag2 Then
+                    If MovUpDn2.Enabled Then
+                        If CursorPoint(CursorNo) = 0 Then
                             CursorPoint(CursorNo) = CInt((CursorPos / _
                                                             YSpeed(CursorNo) * _
                                                             SampSpeed(SampleSpeed(CursorNo) - 1)))
                         End If
                         PointCount = Convert.ToInt32(MovUpDn2.Value)
                         CursorPoint(CursorNo) += PointCount
-                        flag2 = CursorPoint(CursorNo) < StaDp(CursorNo)
-                        If flag2 Then
+                        If CursorPoint(CursorNo) < StaDp(CursorNo) Then
                             CursorPoint(CursorNo) = StaDp(CursorNo)
                         End If
-                        flag2 = EndDp(CursorNo) < CursorPoint(CursorNo)
-                        If flag2 Then
+                        If EndDp(CursorNo) < CursorPoint(CursorNo) Then
                             CursorPoint(CursorNo) = EndDp(CursorNo)
                         End If
                         CursorPos = (CursorPoint(CursorNo) * _
                                 YSpeed(CursorNo)) / _
                                 SampSpeed(SampleSpeed(CursorNo) - 1)
                         For i = 0 To 4
-                            flag2 = i <> CursorNo
-                            If flag2 Then
+                            If i <> CursorNo Then
                                 CursorPoint(i) = 0
                             End If
                         Next i
@@ -808,12 +755,10 @@ Partial Public Class MainForm
     Private Sub resizeDraw()
 
         Dim i As Short
-        Dim flag As Boolean
 
         ' An empty box sets its limit to 0, and so does a box that holds no number, which is
         ' emptied. The current culture decides the decimal separator.
-        flag = IsNumeric(XDspMaxTxtBox.Text)
-        If flag Then
+        If IsNumeric(XDspMaxTxtBox.Text) Then
             X_Max_val = CType(XDspMaxTxtBox.Text, Double)
             XDspMaxTxtBox.Text = X_Max_val.ToString("#0.000")
         Else
@@ -821,8 +766,7 @@ Partial Public Class MainForm
             XDspMaxTxtBox.Text = ""
         End If
 
-        flag = IsNumeric(XDspMinTxtBox.Text)
-        If flag Then
+        If IsNumeric(XDspMinTxtBox.Text) Then
             X_Min_val = CType(XDspMinTxtBox.Text, Double)
             XDspMinTxtBox.Text = X_Min_val.ToString("#0.000")
         Else
@@ -830,8 +774,7 @@ Partial Public Class MainForm
             XDspMinTxtBox.Text = ""
         End If
 
-        flag = IsNumeric(YDspMaxTxtBox.Text)
-        If flag Then
+        If IsNumeric(YDspMaxTxtBox.Text) Then
             Y_Max_val = CType(YDspMaxTxtBox.Text, Double)
             YDspMaxTxtBox.Text = Y_Max_val.ToString("#0.000")
         Else
@@ -839,8 +782,7 @@ Partial Public Class MainForm
             YDspMaxTxtBox.Text = ""
         End If
 
-        flag = IsNumeric(YDspMinTxtBox.Text)
-        If flag Then
+        If IsNumeric(YDspMinTxtBox.Text) Then
             Y_Min_val = CType(YDspMinTxtBox.Text, Double)
             YDspMinTxtBox.Text = Y_Min_val.ToString("#0.000")
         Else
@@ -859,17 +801,14 @@ Partial Public Class MainForm
 
     Private Sub TabControl1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
 
-        Dim flag As Boolean
         Dim i As Short
 
         i = CType(TabControl1.SelectedIndex, Short)
 
         ' Tab index i is taken as run index i. If that run is shown, the visible cursor moves to
         ' it.
-        flag = DFileChkBox(i).Checked
-        If flag Then
-            flag = ScatterGraph1.Cursors(CursorNo).Visible
-            If flag Then
+        If DFileChkBox(i).Checked Then
+            If ScatterGraph1.Cursors(CursorNo).Visible Then
                 ScatterGraph1.Cursors(CursorNo).Visible = False
                 ScatterGraph1.Cursors(i).Visible = True
             End If
@@ -877,8 +816,7 @@ Partial Public Class MainForm
 
             ' Only the upper bound is enforced here. The cursor is pulled back to the end of the
             ' selected run's travel.
-            flag = Distance(CursorNo) < CursorPos
-            If flag Then
+            If Distance(CursorNo) < CursorPos Then
                 CursorPos = Distance(CursorNo)	' 4/5/1999
             End If
             ScatterGraph1.Cursors(CursorNo).XPosition = CursorPos
@@ -886,8 +824,7 @@ Partial Public Class MainForm
             ' Otherwise the loop counts down, so the lowest checked run wins, and a visible cursor
             ' moves with it. When none is checked, CursorNo stays as it was.
             For i = 4 To 0 Step -1
-                flag = DFileChkBox(i).Checked
-                If flag Then
+                If DFileChkBox(i).Checked Then
                     If ScatterGraph1.Cursors(CursorNo).Visible Then
                         ScatterGraph1.Cursors(CursorNo).Visible = False
                         ScatterGraph1.Cursors(i).Visible = True
@@ -896,15 +833,13 @@ Partial Public Class MainForm
                 End If
             Next i
 
-            flag = Distance(CursorNo) < CursorPos
-            If flag Then
+            If Distance(CursorNo) < CursorPos Then
                 CursorPos = Distance(CursorNo)
             End If
             ScatterGraph1.Cursors(CursorNo).XPosition = CursorPos
         End If
 
-        flag = CursorEnable
-        If flag Then
+        If CursorEnable Then
             dispCursorValue()
         End If
 
