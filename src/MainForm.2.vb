@@ -8,11 +8,11 @@ Partial Public Class MainForm
         Dim RetVal As Boolean
         Dim i As Short
 
-        ' Declared As Object, so Show, Refresh and Close are late-bound. Refresh paints the splash
-        ' now, because the message loop is not running yet during the long setup below.
-        Dim SplphForm As Object = New StartupSplash
-        SplphForm.Show()
-        SplphForm.Refresh()
+        ' Refresh paints the splash now, because the message loop is not running yet during the
+        ' long setup below.
+        Dim SplashForm As New StartupSplash
+        SplashForm.Show()
+        SplashForm.Refresh()
 
         ' Index 0 to 4 of every control array maps to the controls suffixed 1 to 5, one slot per
         ' data file. Code that indexes by file slot depends on all of them being filled here.
@@ -107,8 +107,6 @@ Partial Public Class MainForm
         EndLodULbl(4) = EndLodULbl5
 
         Fname = ""
-        ' Each outer array must already have at least five elements. Each slot gets 16 entries (0
-        ' to 15), and the Samples and Operators slots below get 32.
         For i = 0 To 4 Step 1
             ReDim DateStr(i)(0 To 15)
         Next
@@ -203,8 +201,8 @@ Partial Public Class MainForm
         YAxisAe.Visible = False
 
         ' The splash is closed only after all setup, including the USB retries, has finished.
-        SplphForm.Close()
-        SplphForm.Dispose()
+        SplashForm.Close()
+        SplashForm.Dispose()
 
         ' Brings the main form to the front after the splash closes.
         Me.Activate()
