@@ -39,8 +39,8 @@ Public Module UsbModule
     ''' <summary>
     ''' Makes up to three attempts and returns one of: the device reply code on success,
     ''' ERR_TIMEOUT on timeout, ERR_USB on a short send, or ERR_COLLISION when all three attempts
-    ''' hit Collision. Collision retries follow immediately with no wait. While waiting, the reply queue is polled without
-    ''' sleeping until a reply arrives or the timeout exception is thrown.
+    ''' hit Collision. Collision retries follow immediately with no wait. While waiting, the reply
+    ''' queue is polled without sleeping until a reply arrives or the timeout exception is thrown.
     ''' </summary>
     Private Function TargetParamWrite(ByVal ID As Integer, ByVal subAddress As Integer, ByVal value As Integer) As Integer
         Dim param As Integer
