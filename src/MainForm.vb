@@ -76,7 +76,7 @@ Partial Public Class MainForm
     Private DevType As Integer   'Device type
     Private RomVer As Integer   'ROM version
     Private RomRelease As Integer   'ROM release
-    Private Serial As Integer   'Serial interface
+    Private Serial As Integer   'Serial number
 
     Const BLOCK_LEN As Integer = 128        ' Define length of page
     Const HEADER_LEN As Integer = 256       ' Define length of header
